@@ -1,0 +1,14 @@
+Imports System.Management
+Imports System.Threading.Thread
+Imports Microsoft.Win32
+
+
+Partial Public Class Form1
+
+    Inherits System.Windows.Forms.Form
+
+#Region " Windows Form Designer generated code "
+
+
+#End Region
+End Class
