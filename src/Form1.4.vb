@@ -331,4 +331,20 @@ Partial Public Class Form1
         Dim newwindowsthread As New Threading.Thread(AddressOf CheckForUpdates)
         newwindowsthread.Start()
     End Sub
+
+    Private Sub CheckForUpdates()
+        Try
+            Dim latest As New Version(New WebClient().DownloadString("http://www.torrilin.example/version.txt").Trim())
+            If latest > My.Application.Info.Version Then
+                If MsgBox("Version " & latest.ToString & " is available. Would you like to open the download page?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, My.Application.Info.Title) = MsgBoxResult.Yes Then
+                    Process.Start("http://www.torrilin.example")
+                End If
+            ElseIf ManualUpdate Then
+                MsgBox("You have the latest version.", MsgBoxStyle.Information, My.Application.Info.Title)
+            End If
+        Catch ex As Exception
+            If ManualUpdate Then MsgBox("Could not check for updates." + vbCrLf + "Error message:" + vbCrLf + ex.Message, MsgBoxStyle.Exclamation, My.Application.Info.Title)
+        End Try
+        ManualUpdate = False
+    End Sub
 End Class

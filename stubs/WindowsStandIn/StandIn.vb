@@ -1,0 +1,72 @@
+' Stand-in for what Mono lacks of Windows (shared/WINDOWS-STANDIN.md): Harmony patches that give the
+' program a system folder, a Windows version and the shell's "open", and keep the stand-in's own
+' in-memory assembly out of its view; and the layout of the stand-in Windows from the seed.
+' Settings (environment, set by stubs/standin-env): WP_WINDOWS, WP_WINDOWS_VERSION, SystemRoot.
+Imports System.IO
+Imports System.Reflection
+Imports HarmonyLib
+Imports Microsoft.Win32
+
+Public Class StandIn
+    ''' <summary>Installs the patches in the calling AppDomain.</summary>
+    Public Shared Sub Install()
+        Dim h As New Harmony("WindowsStandIn")
+        h.Patch(GetType(Environment).GetMethod("GetFolderPath", {GetType(Environment.SpecialFolder), GetType(Environment.SpecialFolderOption)}), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(FolderPrefix)))
+        h.Patch(GetType(AppDomain).GetMethod("GetAssemblies"), postfix:=New HarmonyMethod(GetType(StandIn), NameOf(AssembliesPostfix)))
+        h.Patch(GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ShellOpenPrefix)))
+        Dim version As New Version(If(Environment.GetEnvironmentVariable("WP_WINDOWS_VERSION"), "6.0.6002"))
+        GetType(Environment).GetField("os", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, New OperatingSystem(PlatformID.Unix, version))
+    End Sub
+
+    Private Shared Function FolderPrefix(ByVal folder As Environment.SpecialFolder, ByRef __result As String) As Boolean
+        If folder <> Environment.SpecialFolder.System Then Return True
+        __result = Environment.GetEnvironmentVariable("SystemRoot") & "\System32"
+        Return False
+    End Function
+
+    Private Shared Sub AssembliesPostfix(ByRef __result As Assembly())
+        __result = Array.FindAll(__result, Function(a) Not a.IsDynamic AndAlso a.Location <> "")
+    End Sub
+
+    ''' <summary>URLs and documents go to xdg-open, which Mono finds on PATH but fails to run.</summary>
+    Private Shared Sub ShellOpenPrefix(ByVal startInfo As ProcessStartInfo)
+        Dim target As String = startInfo.FileName
+        If target.Contains("://") OrElse (File.Exists(target) AndAlso Not target.EndsWith(".exe", StringComparison.OrdinalIgnoreCase)) Then
+            startInfo.FileName = "xdg-open"
+            startInfo.Arguments = """" & target & """"
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Lays out the stand-in Windows under WP_WINDOWS from the seed beside this assembly, once:
+    ''' afterwards it is kept, as a real machine keeps its state.
+    ''' </summary>
+    Public Shared Sub Layout()
+        Dim windows As String = Environment.GetEnvironmentVariable("SystemRoot")
+        Dim hosts As String = Path.Combine(windows, "System32", "drivers", "etc", "HOSTS")
+        If File.Exists(hosts) Then Return
+        Dim seed As String = Path.Combine(Path.GetDirectoryName(GetType(StandIn).Assembly.Location), "seed")
+        For Each folder As String In {Path.GetDirectoryName(hosts), Path.Combine(windows, "Temp"), Path.Combine(windows, "System32", "spool", "PRINTERS"), Path.GetTempPath(), Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)}
+            Directory.CreateDirectory(folder)
+        Next
+        File.Copy(Path.Combine(seed, "hosts"), hosts)
+        Dim key As RegistryKey = Nothing
+        For Each line As String In File.ReadAllLines(Path.Combine(seed, "registry.txt"))
+            If line.StartsWith("[") Then
+                Dim name As String = line.Trim("["c, "]"c)
+                Dim hive As RegistryKey = If(name.StartsWith("HKCU\"), Registry.CurrentUser, Registry.LocalMachine)
+                key = hive.CreateSubKey(name.Substring(5))
+            ElseIf line.Contains("=") AndAlso Not line.StartsWith(";") Then
+                Dim name As String = line.Substring(0, line.IndexOf("="c))
+                Dim data As String = Environment.ExpandEnvironmentVariables(line.Substring(name.Length + 1))
+                If data.StartsWith("dword:") Then
+                    key.SetValue(name, CInt(data.Substring(6)), RegistryValueKind.DWord)
+                ElseIf data.StartsWith("multi:") Then
+                    key.SetValue(name, data.Substring(6).Split("|"c), RegistryValueKind.MultiString)
+                Else
+                    key.SetValue(name, data, RegistryValueKind.String)
+                End If
+            End If
+        Next
+    End Sub
+End Class
