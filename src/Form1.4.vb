@@ -220,6 +220,16 @@ Partial Public Class Form1
         Dim polkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)
         polkey.SetValue("legalnoticetext", InputBox("Please enter the text of the notice:", "Legal Notice Text", polkey.GetValue("legalnoticetext").ToString), RegistryValueKind.String)
     End Sub
+    Private Sub ExpDelRadio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExpDelDisabledRadio.Click, ExpDelOFFRadio.Click, ExpDelONRadio.Click
+        Dim polkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
+        If sender Is ExpDelONRadio Then
+            polkey.SetValue("ConfirmFileDelete", "1", RegistryValueKind.DWord)
+        ElseIf sender Is ExpDelOFFRadio Then
+            polkey.SetValue("ConfirmFileDelete", "0", RegistryValueKind.DWord)
+        Else
+            polkey.DeleteValue("ConfirmFileDelete", False)
+        End If
+    End Sub
 #Region "GROUP EVENT HANDLERS"
     Private Sub PolLogToggleHandler(ByVal sender As CheckBox, ByVal e As System.EventArgs)
         Dim polkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)

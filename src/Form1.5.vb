@@ -44,6 +44,116 @@ Partial Public Class Form1
         End Select
     End Sub
 
+    Private Sub SpecialPage_Enter(sender As Object, e As EventArgs) Handles SpecialPage.Enter
+        Cursor = Cursors.WaitCursor
+        If Special_loaded = False Then
+            SpeSecSEHOPBox.Checked = CStr(Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager\kernel").GetValue(CStr(SpeSecSEHOPBox.Tag), "")) = "0"
+            RDPNumeric.Value = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Terminal Server\WinStations\RDP-Tcp").GetValue("PortNumber", 3389)
+            RDPInsecureLabel.Visible = RDPNumeric.Value = 3389
+            Select Case CStr(Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager").GetValue("CWDIllegalInDllSearch", ""))
+                Case "0"
+                    RemDLLTrackBar.Value = 1
+                Case "0xFFFFFFFF"
+                    RemDLLTrackBar.Value = 2
+                Case "1"
+                    RemDLLTrackBar.Value = 3
+                Case "2"
+                    RemDLLTrackBar.Value = 4
+                Case Else
+                    RemDLLTrackBar.Value = 0
+            End Select
+            RemDLLTrackBar_Scroll(RemDLLTrackBar, e)
+            AHCIBox.Checked = CStr(Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\services\msahci").GetValue("Start", "")) = "0"
+            Dim fsutil As New Process
+            fsutil.StartInfo = New ProcessStartInfo("fsutil", "behavior query disabledeletenotify")
+            fsutil.StartInfo.UseShellExecute = False
+            fsutil.StartInfo.RedirectStandardOutput = True
+            fsutil.StartInfo.CreateNoWindow = True
+            fsutil.Start()
+            TrimBox.Checked = fsutil.StandardOutput.ReadToEnd().Contains("= 0")
+            fsutil.WaitForExit()
+            Dim desktop As RegistryKey = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop")
+            DragNumeric.Value = CInt(desktop.GetValue("DragHeight", 4))
+            MenuDelayNumeric.Value = CInt(desktop.GetValue("MenuShowDelay", 400))
+            Dim office_names As New Dictionary(Of String, String) From {{"8.0", "97"}, {"9.0", "2000"}, {"10.0", "XP"}, {"11.0", "2003"}, {"12.0", "2007"}, {"14.0", "2010"}, {"15.0", "2013"}}
+            For Each office_version As String In Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Office").GetSubKeyNames()
+                If office_names.ContainsKey(office_version) Then
+                    OfficeLabel.Text = "Version of Microsoft Office detected: " & office_names(office_version)
+                    OfficeCompLink.Visible = Val(office_version) < 12
+                End If
+            Next
+            Dim installed As String = ""
+            Dim uninstall As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Uninstall")
+            For Each program As String In uninstall.GetSubKeyNames()
+                installed &= CStr(uninstall.OpenSubKey(program).GetValue("DisplayName", "")) & vbCrLf
+            Next
+            If installed.Contains("SpywareBlaster") And installed.Contains("Spybot") Then
+                AntiSpyLabel.Text = "AntiSpyware Protection Level: OK"
+            Else
+                AntiSpyLabel.Text = "AntiSpyware Protection Level: Low"
+                AntiSpyLabel2.Visible = True
+            End If
+            Special_loaded = True
+        End If
+        Cursor = Cursors.Arrow
+    End Sub
+
+    Private Sub SpeSecSEHOPBox_Click(sender As Object, e As EventArgs) Handles SpeSecSEHOPBox.Click
+        Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager\kernel", True).SetValue(CStr(SpeSecSEHOPBox.Tag), If(SpeSecSEHOPBox.Checked, 0, 1), RegistryValueKind.DWord)
+    End Sub
+
+    Private Sub AHCIBox_Click(sender As Object, e As EventArgs) Handles AHCIBox.Click
+        Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\services\msahci", True).SetValue("Start", If(AHCIBox.Checked, 0, 3), RegistryValueKind.DWord)
+    End Sub
+
+    Private Sub TrimBox_Click(sender As Object, e As EventArgs) Handles TrimBox.Click
+        Process.Start("fsutil", "behavior set disabledeletenotify " & If(TrimBox.Checked, "0", "1")).WaitForExit()
+    End Sub
+
+    Private Sub DragNumeric_Click(sender As Object, e As EventArgs) Handles DragNumeric.Click
+        Dim desktop As RegistryKey = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
+        desktop.SetValue("DragHeight", DragNumeric.Value.ToString)
+        desktop.SetValue("DragWidth", DragNumeric.Value.ToString)
+    End Sub
+
+    Private Sub MenuDelayNumeric_Click(sender As Object, e As EventArgs) Handles MenuDelayNumeric.Click
+        Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True).SetValue("MenuShowDelay", MenuDelayNumeric.Value.ToString)
+    End Sub
+
+    Private Sub SEHOPPicture_Click(sender As Object, e As EventArgs) Handles SEHOPPicture.Click
+        System.Diagnostics.Process.Start("http://support.microsoft.com/kb/956607")
+    End Sub
+
+    Private Sub RDPPicture_Click(sender As Object, e As EventArgs) Handles RDPPicture.Click
+        System.Diagnostics.Process.Start("http://support.microsoft.com/kb/306759")
+    End Sub
+
+    Private Sub AHCIPicture_Click(sender As Object, e As EventArgs) Handles AHCIPicture.Click
+        System.Diagnostics.Process.Start("http://support.microsoft.com/kb/922976")
+    End Sub
+
+    Private Sub TrimPicture_Click(sender As Object, e As EventArgs) Handles TrimPicture.Click
+        System.Diagnostics.Process.Start("http://blogs.msdn.com/b/e7/archive/2009/05/05/support-and-q-a-for-solid-state-drives-and.aspx")
+    End Sub
+
+    Private Sub DualBootButton_Click(sender As Object, e As EventArgs) Handles DualBootButton.Click
+        Dim other_windows As String = InputBox("Please enter the Windows folder of the other Windows installation on this computer (e.g. D:\Windows):", "Fix dual boot system")
+        If other_windows = "" Then Return
+        Dim load As New Process
+        load.StartInfo = New ProcessStartInfo("reg", "load hklm\other_system """ & other_windows & "\System32\config\SYSTEM""")
+        load.StartInfo.UseShellExecute = False
+        load.StartInfo.CreateNoWindow = True
+        load.Start()
+        load.WaitForExit()
+        If load.ExitCode <> 0 Then
+            MsgBox("The registry of the other Windows installation could not be loaded.", MsgBoxStyle.Critical, My.Application.Info.Title)
+            Return
+        End If
+        need_hive_unload = True
+        Registry.LocalMachine.OpenSubKey("other_system\MountedDevices", True).DeleteValue("\DosDevices\" & Environment.GetEnvironmentVariable("SystemDrive"), False)
+        MsgBox("Done. The other Windows installation will no longer mount this system's drive, so it can no longer delete this system's restore points.", MsgBoxStyle.Information, My.Application.Info.Title)
+    End Sub
+
     Private Sub OfficeCompLink_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles OfficeCompLink.LinkClicked
         System.Diagnostics.Process.Start("http://www.microsoft.com/en-us/download/details.aspx?id=3")
     End Sub

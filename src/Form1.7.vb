@@ -189,6 +189,59 @@ Partial Class Form1
         End Try
     End Sub
 
+    Private Sub ShellButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShellButton.Click
+        Try
+            Dim res As New Process
+            res.StartInfo.UseShellExecute = False
+            res.StartInfo.CreateNoWindow = True
+            res.StartInfo.FileName = "taskkill"
+            res.StartInfo.Arguments = "/f /im explorer.exe"
+            res.Start()
+            res.WaitForExit()
+            res.StartInfo.FileName = "explorer.exe"
+            res.StartInfo.Arguments = ""
+            res.Start()
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Application.Info.Title)
+        End Try
+    End Sub
+
+    Private Sub PrinterButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrinterButton.Click
+        Try
+            Dim res As New Process
+            res.StartInfo.UseShellExecute = False
+            res.StartInfo.CreateNoWindow = True
+            res.StartInfo.FileName = "net"
+            res.StartInfo.Arguments = "stop spooler"
+            res.Start()
+            res.WaitForExit()
+            For Each job As String In Directory.GetFiles(Environment.GetEnvironmentVariable("windir") & "\System32\spool\PRINTERS")
+                File.Delete(job)
+            Next
+            res.StartInfo.Arguments = "start spooler"
+            res.Start()
+            res.WaitForExit()
+            MsgBox("The printer queue has been cleared.", MsgBoxStyle.Information, My.Application.Info.Title)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Application.Info.Title)
+        End Try
+    End Sub
+
+    Private Sub Winsock_reset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Winsock_reset.Click
+        Try
+            Dim res As New Process
+            res.StartInfo.UseShellExecute = False
+            res.StartInfo.CreateNoWindow = True
+            res.StartInfo.FileName = "netsh"
+            res.StartInfo.Arguments = "winsock reset"
+            res.Start()
+            res.WaitForExit()
+            MsgBox("Winsock has been reset. You must restart the computer to complete the reset.", MsgBoxStyle.Information, My.Application.Info.Title)
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Application.Info.Title)
+        End Try
+    End Sub
+
     Private Sub RegMiscLogonInfoBox_Toggle(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegMiscLogonInfoBox.Click
         PolLogToggleHandler(CType(sender, System.Windows.Forms.CheckBox), e)
     End Sub

@@ -94,6 +94,10 @@ Public Class StandInFixture
         End SyncLock
     End Sub
 
+    Public Shared Sub Logged(ByVal text As String)
+        WaitFor(Function() Log().Replace("\", "/").Contains(text), "the log to show " & text & vbCrLf & Log())
+    End Sub
+
     Public Shared Function Log() As String
         Dim file As String = Environment.GetEnvironmentVariable("WP_LOG")
         Return If(IO.File.Exists(file), IO.File.ReadAllText(file), "")
@@ -126,6 +130,30 @@ Public Class StandInFixture
     Public Shared Sub Click(ByVal target As Object)
         OnUi(Sub() target.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty}))
     End Sub
+
+    ''' <summary>Raises Enter as moving into the control does.</summary>
+    Public Shared Sub Enter(ByVal target As Control)
+        OnUi(Sub() target.GetType().GetMethod("OnEnter", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target, {EventArgs.Empty}))
+    End Sub
+
+    ''' <summary>Sets the Windows version the program sees, as WP_WINDOWS_VERSION does at start.</summary>
+    Public Shared Sub Windows(ByVal version As String)
+        GetType(Environment).GetField("os", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, New OperatingSystem(PlatformID.Unix, New Version(version)))
+    End Sub
+
+    ''' <summary>Waits for the open form of that type (a modal dialog) and returns it.</summary>
+    Public Shared Function OpenForm(Of T As Form)(Optional ByVal which As Func(Of T, Boolean) = Nothing) As T
+        Dim found As T = Nothing
+        WaitFor(Function()
+                    OnUi(Sub() found = Application.OpenForms.OfType(Of T)().FirstOrDefault(If(which, Function(f) True)))
+                    Return found IsNot Nothing
+                End Function, "the " & GetType(T).Name & " dialog")
+        Return found
+    End Function
+
+    Public Shared Function HKLM(ByVal key As String) As Microsoft.Win32.RegistryKey
+        Return Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key, True)
+    End Function
 
     Public Shared Sub Close(ByVal form As Form)
         OnUi(Sub() form.Close())

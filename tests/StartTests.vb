@@ -34,7 +34,7 @@ Public Class StartTests
         File.WriteAllText(Environment.GetEnvironmentVariable("WP_LOG"), "")
         CheckNow("1.2.0", MsgBoxResult.Yes)
         Assert.StartsWith("Version 1.2.0 is available.", Said()(0))
-        Assert.Contains("xdg-open http://www.torrilin.example", Log())
+        Logged("xdg-open http://www.torrilin.example")
     End Sub
 
     <Fact>

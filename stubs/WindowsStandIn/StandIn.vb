@@ -1,6 +1,8 @@
 ' Stand-in for what Mono lacks of Windows (shared/WINDOWS-STANDIN.md): Harmony patches that give the
-' program a system folder, a Windows version and the shell's "open", and keep the stand-in's own
+' program a system folder, a Windows version, the shell's "open" and WMI (Wmi.vb), and keep the stand-in's own
 ' in-memory assembly out of its view; and the layout of the stand-in Windows from the seed.
+' The seed's OtherWindows is another Windows installation on the same machine, whose SYSTEM hive is
+' a registry folder that the reg stand-in links into HKLM.
 ' Settings (environment, set by stubs/standin-env): WP_WINDOWS, WP_WINDOWS_VERSION, SystemRoot.
 Imports System.IO
 Imports System.Reflection
@@ -14,6 +16,7 @@ Public Class StandIn
         h.Patch(GetType(Environment).GetMethod("GetFolderPath", {GetType(Environment.SpecialFolder), GetType(Environment.SpecialFolderOption)}), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(FolderPrefix)))
         h.Patch(GetType(AppDomain).GetMethod("GetAssemblies"), postfix:=New HarmonyMethod(GetType(StandIn), NameOf(AssembliesPostfix)))
         h.Patch(GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ShellOpenPrefix)))
+        h.Patch(GetType(Interaction).GetMethod("GetObject"), prefix:=New HarmonyMethod(GetType(Wmi), NameOf(Wmi.GetObjectPrefix)))
         Dim version As New Version(If(Environment.GetEnvironmentVariable("WP_WINDOWS_VERSION"), "6.0.6002"))
         GetType(Environment).GetField("os", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, New OperatingSystem(PlatformID.Unix, version))
     End Sub
@@ -50,6 +53,7 @@ Public Class StandIn
             Directory.CreateDirectory(folder)
         Next
         File.Copy(Path.Combine(seed, "hosts"), hosts)
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(seed, "OtherWindows"), Path.Combine(Path.GetDirectoryName(windows), "OtherWindows"))
         Dim key As RegistryKey = Nothing
         For Each line As String In File.ReadAllLines(Path.Combine(seed, "registry.txt"))
             If line.StartsWith("[") Then
