@@ -31,12 +31,17 @@ Public Class StandIn
         __result = Array.FindAll(__result, Function(a) Not a.IsDynamic AndAlso a.Location <> "")
     End Sub
 
-    ''' <summary>URLs and documents go to xdg-open, which Mono finds on PATH but fails to run.</summary>
+    ''' <summary>
+    ''' URLs and documents go to xdg-open, which Mono finds on PATH but fails to run; other
+    ''' arguments keep their backslashes, which Mono's shell-style parsing would drop.
+    ''' </summary>
     Private Shared Sub ShellOpenPrefix(ByVal startInfo As ProcessStartInfo)
         Dim target As String = startInfo.FileName
         If target.Contains("://") OrElse (File.Exists(target) AndAlso Not target.EndsWith(".exe", StringComparison.OrdinalIgnoreCase)) Then
             startInfo.FileName = "xdg-open"
             startInfo.Arguments = """" & target & """"
+        Else
+            startInfo.Arguments = startInfo.Arguments.Replace("\", "\\")
         End If
     End Sub
 
