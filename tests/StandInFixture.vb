@@ -155,6 +155,10 @@ Public Class StandInFixture
         Return Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key, True)
     End Function
 
+    Public Shared Sub ClickLink(ByVal link As LinkLabel)
+        OnUi(Sub() link.GetType().GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))}))
+    End Sub
+
     Public Shared Sub Close(ByVal form As Form)
         OnUi(Sub() form.Close())
     End Sub

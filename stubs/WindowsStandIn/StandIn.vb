@@ -16,6 +16,7 @@ Public Class StandIn
         h.Patch(GetType(Environment).GetMethod("GetFolderPath", {GetType(Environment.SpecialFolder), GetType(Environment.SpecialFolderOption)}), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(FolderPrefix)))
         h.Patch(GetType(AppDomain).GetMethod("GetAssemblies"), postfix:=New HarmonyMethod(GetType(StandIn), NameOf(AssembliesPostfix)))
         h.Patch(GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ShellOpenPrefix)))
+        h.Patch(GetType(Process).GetMethod("StartWithCreateProcess", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ArgumentsPrefix)))
         h.Patch(GetType(Interaction).GetMethod("GetObject"), prefix:=New HarmonyMethod(GetType(Wmi), NameOf(Wmi.GetObjectPrefix)))
         Dim version As New Version(If(Environment.GetEnvironmentVariable("WP_WINDOWS_VERSION"), "6.0.6002"))
         GetType(Environment).GetField("os", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, New OperatingSystem(PlatformID.Unix, version))
@@ -41,8 +42,12 @@ Public Class StandIn
             startInfo.FileName = "xdg-open"
             startInfo.Arguments = """" & target & """"
         Else
-            startInfo.Arguments = startInfo.Arguments.Replace("\", "\\")
+            ArgumentsPrefix(startInfo)
         End If
+    End Sub
+
+    Private Shared Sub ArgumentsPrefix(ByVal startInfo As ProcessStartInfo)
+        startInfo.Arguments = startInfo.Arguments.Replace("\", "\\")
     End Sub
 
     ''' <summary>
