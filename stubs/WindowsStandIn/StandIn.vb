@@ -1,5 +1,6 @@
 ' Stand-in for what Mono lacks of Windows (shared/WINDOWS-STANDIN.md): Harmony patches that give the
-' program a system folder, a Windows version, the shell's "open" and WMI (Wmi.vb), and keep the stand-in's own
+' program a system folder, a Windows version, the shell's "open", downloads with showUI and WMI
+' (Wmi.vb), and keep the stand-in's own
 ' in-memory assembly out of its view; and the layout of the stand-in Windows from the seed.
 ' The seed's OtherWindows is another Windows installation on the same machine, whose SYSTEM hive is
 ' a registry folder that the reg stand-in links into HKLM.
@@ -17,6 +18,7 @@ Public Class StandIn
         h.Patch(GetType(AppDomain).GetMethod("GetAssemblies"), postfix:=New HarmonyMethod(GetType(StandIn), NameOf(AssembliesPostfix)))
         h.Patch(GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ShellOpenPrefix)))
         h.Patch(GetType(Process).GetMethod("StartWithCreateProcess", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ArgumentsPrefix)))
+        h.Patch(GetType(Devices.Network).GetMethod("DownloadFile", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Boolean), GetType(Integer), GetType(Boolean), GetType(FileIO.UICancelOption)}), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(DownloadPrefix)))
         h.Patch(GetType(Interaction).GetMethod("GetObject"), prefix:=New HarmonyMethod(GetType(Wmi), NameOf(Wmi.GetObjectPrefix)))
         Dim version As New Version(If(Environment.GetEnvironmentVariable("WP_WINDOWS_VERSION"), "6.0.6002"))
         GetType(Environment).GetField("os", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, New OperatingSystem(PlatformID.Unix, version))
@@ -45,6 +47,14 @@ Public Class StandIn
             ArgumentsPrefix(startInfo)
         End If
     End Sub
+
+    ''' <summary>Mono's DownloadFile with its progress dialog (showUI) throws; this downloads without it.</summary>
+    Private Shared Function DownloadPrefix(ByVal __0 As String, ByVal __1 As String) As Boolean
+        Using client As New Net.WebClient()
+            client.DownloadFile(__0, __1)
+        End Using
+        Return False
+    End Function
 
     Private Shared Sub ArgumentsPrefix(ByVal startInfo As ProcessStartInfo)
         startInfo.Arguments = startInfo.Arguments.Replace("\", "\\")

@@ -1,0 +1,1 @@
+# list of ad servers from http://pgl.yoyo.org/adservers/ 127.0.0.1 ads.example 127.0.0.1 tracker.example

@@ -1,0 +1,108 @@
+Imports System.IO
+Imports WindowsPolisher.Tests.StandInFixture
+
+<Collection("Windows")>
+Public Class InternetTests
+    Private Shared ReadOnly Hosts As String = Path.Combine(Environment.GetEnvironmentVariable("SystemRoot"), "System32", "drivers", "etc", "HOSTS")
+
+    Private Shared Function Internet() As WindowsPolisher.Form1
+        Dim form = StartFresh()
+        OnUi(Sub() form.TabControl1.SelectedTab = form.InternetPage)
+        Enter(form.InternetPage)
+        File.WriteAllText(Environment.GetEnvironmentVariable("WP_LOG"), "")
+        Answer()
+        Return form
+    End Function
+
+    <Fact>
+    Public Sub ThePageListsTheAdaptersAndTheFilterInUse()
+        File.Copy(Path.Combine(Web, "winhelp2002.mvps.org", "hosts.txt"), Hosts, True)
+        Dim form = Internet()
+        OnUi(Sub()
+                 Assert.DoesNotContain("lo", form.AdapterComboBox.Items.Cast(Of String)())
+                 Assert.StartsWith("DNS Addresses: ", form.DNSTextBox.Text)
+                 Assert.Equal("Original / Custom", form.DNSComboBox.SelectedItem)
+                 Assert.Equal("MVPS", form.HostsComboBox.SelectedItem)
+                 form.GetType().GetMethod("HostsComboBox_SelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.HostsComboBox, EventArgs.Empty})
+                 Assert.Equal("Speed: ●●● Security: ●●●●", form.HostsDescrLabel.Text)
+                 form.GetType().GetMethod("AdapterComboBox_SelectionChangeCommitted", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.AdapterComboBox, EventArgs.Empty})
+                 Assert.Contains("Description: " & form.AdapterComboBox.Items(0), form.DNSTextBox.Text)
+             End Sub)
+        Close(form)
+    End Sub
+
+    <Theory>
+    <InlineData("MVPS", "MVPS HOSTS")>
+    <InlineData("PGL", "http://pgl.yoyo.org/")>
+    <InlineData("None", "Microsoft Corp.")>
+    Public Sub ApplyingAFilterReplacesTheHostsFileAndKeepsTheOld(ByVal filter As String, ByVal mark As String)
+        Dim form = Internet()
+        OnUi(Sub()
+                 form.HostsComboBox.SelectedItem = filter
+                 form.HostApplyButton.PerformClick()
+             End Sub)
+        Assert.Contains(mark, File.ReadAllText(Hosts))
+        Assert.Equal(filter & " hosts filter applied successfully!", Said()(0).Replace("NoneHost", "None"))
+        Assert.NotEmpty(Directory.GetFiles(Path.GetDirectoryName(Hosts), "HOSTS_*"))
+        Logged("cmd /c net stop dnscache & net stop CryptSvc" & vbLf & "net stop dnscache" & vbLf & "net stop CryptSvc")
+        Logged("net start CryptSvc")
+        Close(form)
+        form = Internet()
+        Assert.Equal(filter, form.HostsComboBox.SelectedItem)
+        OnUi(Sub()
+                 form.HostsComboBox.SelectedItem = "Default"
+                 form.HostApplyButton.PerformClick()
+             End Sub)
+        Assert.Equal(File.ReadAllText(Path.Combine(Folder, "Hosts_default")), File.ReadAllText(Hosts))
+        Close(form)
+    End Sub
+
+    <Fact>
+    Public Sub CheckForFilterUpdatesNamesTheListsThatChanged()
+        For Each list In {"hpHosts", "MVPS", "PGL"}
+            File.Delete(Path.Combine(Folder, list & "_current.txt"))
+        Next
+        Dim form = Internet()
+        OnUi(Sub() form.HostUpdButton.PerformClick())
+        Assert.Equal({"There are updates for the following filters:" & vbCrLf & "   - hpHosts" & vbCrLf & "   - MVPS" & vbCrLf & "   - PGL" & vbCrLf & "Select the filter you want to use and click Apply to update it."}, Said())
+        Answer()
+        OnUi(Sub() form.HostUpdButton.PerformClick())
+        Assert.StartsWith("There are no updates for the filters.", Said()(0))
+        Dim mvps = Path.Combine(Web, "winhelp2002.mvps.org", "hosts.txt")
+        File.AppendAllText(mvps, "0.0.0.0 new.example" & vbCrLf)
+        Answer()
+        OnUi(Sub() form.HostUpdButton.PerformClick())
+        Assert.Contains("   - MVPS" & vbCrLf & "Select", Said()(0))
+        Assert.DoesNotContain("hpHosts", Said()(0))
+        Close(form)
+    End Sub
+
+    <Fact>
+    Public Sub ApplyingADnsPresetSetsTheAdapterServers()
+        Dim form = Internet()
+        Dim adapter As String = Nothing
+        OnUi(Sub()
+                 adapter = form.AdapterComboBox.SelectedItem
+                 form.DNSComboBox.SelectedItem = "Google DNS"
+                 form.DNSButton.PerformClick()
+             End Sub)
+        Assert.Equal("DNS Change successfull.", Said()(0))
+        Assert.Equal("8.8.8.8" & vbLf & "8.8.4.4" & vbLf, File.ReadAllText(Path.Combine(Environment.GetEnvironmentVariable("WP_WINDOWS"), "dns", adapter)))
+        Logged("netsh interface ip add dns name=" & adapter & " addr=8.8.8.8 index=1")
+        OnUi(Sub()
+                 form.DNSComboBox.SelectedItem = "Dynamic DNS"
+                 form.DNSPictureBox.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.DNSPictureBox, {EventArgs.Empty})
+                 form.DNSButton.PerformClick()
+             End Sub)
+        Logged("netsh interface ip set dns " & adapter & " dhcp")
+        Assert.StartsWith("This enables the automatic assignment", Said().Last())
+        OnUi(Sub()
+                 form.DNSComboBox.SelectedItem = "OpenDNS"
+                 form.DNSPictureBox.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.DNSPictureBox, {EventArgs.Empty})
+                 form.DNSComboBox.SelectedItem = "Original / Custom"
+                 form.DNSButton.PerformClick()
+             End Sub)
+        Logged("xdg-open http://www.opendns.com/")
+        Close(form)
+    End Sub
+End Class
