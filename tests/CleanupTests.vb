@@ -7,12 +7,7 @@ Public Class CleanupTests
 
     Private Shared Function Cleanup(Optional ByVal version As String = "6.0.6002") As WindowsPolisher.Form1
         Windows(version)
-        Dim form = StartFresh()
-        OnUi(Sub() form.TabControl1.SelectedTab = form.OptimPage)
-        Enter(form.OptimPage)
-        File.WriteAllText(Environment.GetEnvironmentVariable("WP_LOG"), "")
-        Answer()
-        Return form
+        Return StartOn(Function(f) f.OptimPage)
     End Function
 
     <Fact>

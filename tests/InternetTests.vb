@@ -6,12 +6,7 @@ Public Class InternetTests
     Private Shared ReadOnly Hosts As String = Path.Combine(Environment.GetEnvironmentVariable("SystemRoot"), "System32", "drivers", "etc", "HOSTS")
 
     Private Shared Function Internet() As WindowsPolisher.Form1
-        Dim form = StartFresh()
-        OnUi(Sub() form.TabControl1.SelectedTab = form.InternetPage)
-        Enter(form.InternetPage)
-        File.WriteAllText(Environment.GetEnvironmentVariable("WP_LOG"), "")
-        Answer()
-        Return form
+        Return StartOn(Function(f) f.InternetPage)
     End Function
 
     <Fact>

@@ -7,10 +7,7 @@ Public Class SpecialTests
     Private Const Ahci As String = "SYSTEM\CurrentControlSet\services\msahci"
 
     Private Shared Function Special() As WindowsPolisher.Form1
-        Dim form = StartFresh()
-        OnUi(Sub() form.TabControl1.SelectedTab = form.SpecialPage)
-        Enter(form.SpecialPage)
-        Return form
+        Return StartOn(Function(f) f.SpecialPage)
     End Function
 
     <Fact>

@@ -110,6 +110,16 @@ Public Class StandInFixture
         Return Start(answers)
     End Function
 
+    ''' <summary>Starts Form1 fresh on that tab, with the log and the answers cleared.</summary>
+    Public Shared Function StartOn(ByVal page As Func(Of WindowsPolisher.Form1, TabPage)) As WindowsPolisher.Form1
+        Dim form = StartFresh()
+        OnUi(Sub() form.TabControl1.SelectedTab = page(form))
+        Enter(page(form))
+        File.WriteAllText(Environment.GetEnvironmentVariable("WP_LOG"), "")
+        Answer()
+        Return form
+    End Function
+
     Public Shared Function Start(ParamArray answers() As Object) As WindowsPolisher.Form1
         Dim form As WindowsPolisher.Form1 = Nothing
         Answer(answers)
