@@ -71,6 +71,8 @@ Public Class CleanupTests
         OnUi(Sub() form.WinSXSButton.PerformClick())
         Windows("6.0.6002")
         If tool = "" Then Assert.StartsWith("Only for Windows Vista SP1", Said()(0)) Else Logged(tool)
+        Click(form.WinSXSPicture)
+        Logged("xdg-open http://support.microsoft.com/kb/2592038")
         Close(form)
     End Sub
 
@@ -90,21 +92,25 @@ Public Class CleanupTests
     End Sub
 
     <Fact>
-    Public Sub RemoveUpdateBackupsOnXpDeletesTheBackupFolders()
-        For Each backup In {"$NtUninstallKB123$", "$NtServicePackUninstall$"}
+    Public Sub RemoveUpdateBackupsOnXpKeepsHfMigAndTheServicePackUnlessTicked()
+        For Each backup In {"$NtUninstallKB123$", "$hf_mig$", "$NtServicePackUninstall$"}
             Directory.CreateDirectory(Path.Combine(Windir, backup))
             File.WriteAllBytes(Path.Combine(Windir, backup, "file.bin"), New Byte(2047) {})
         Next
         Dim form = Cleanup("5.1.2600")
         Windows("6.0.6002")
+        OnUi(Sub() form.NTUninstallButton.PerformClick())
+        WaitFor(Function() Said().Length > 0, "the result")
+        Assert.Contains("Backups deleted: 1 Backups open: 0", Said()(0))
+        Assert.Equal({"$hf_mig$", "$NtServicePackUninstall$"}, Directory.GetDirectories(Windir, "$*$").Select(Function(d) Path.GetFileName(d.Replace("\", "/"))).OrderBy(Function(d) d))
+        Assert.Contains("last action: 0MB", form.FreeSpaceLabel.Text)
+        Answer()
         OnUi(Sub()
                  form.XPSPCleanBox.Checked = True
                  form.NTUninstallButton.PerformClick()
              End Sub)
         WaitFor(Function() Said().Length > 0, "the result")
-        Assert.Contains("Backups deleted: 2 Backups open: 0", Said()(0))
-        Assert.Empty(Directory.GetDirectories(Windir, "$*$"))
-        Assert.Contains("last action: 0MB", form.FreeSpaceLabel.Text)
+        Assert.Equal({"$hf_mig$"}, Directory.GetDirectories(Windir, "$*$").Select(Function(d) Path.GetFileName(d.Replace("\", "/"))))
         Close(form)
     End Sub
 End Class

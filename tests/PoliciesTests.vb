@@ -49,7 +49,7 @@ Public Class PoliciesTests
         Dim form = StartFresh()
         For Each state In {CheckState.Checked, CheckState.Indeterminate, CheckState.Unchecked}
             OnUi(Sub() form.RegSecUACAdminBox.CheckState = state)
-            OnUi(Sub() form.GetType().GetMethod("RegSecUACAdminBox_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.RegSecUACAdminBox, EventArgs.Empty}))
+            Raise(form, "RegSecUACAdminBox_Click", form.RegSecUACAdminBox)
             Assert.Equal(CInt(state), CInt(HKLM(System).GetValue("ConsentPromptBehaviorAdmin")))
         Next
         Close(form)

@@ -66,7 +66,7 @@ Public Class SpecialTests
         Assert.Equal({"10", "10", "50"}, {desktop.GetValue("DragHeight"), desktop.GetValue("DragWidth"), desktop.GetValue("MenuShowDelay")})
         For Each position In {0, 2, 4}
             OnUi(Sub() form.RemDLLTrackBar.Value = position)
-            OnUi(Sub() form.GetType().GetMethod("RemDLLTrackBar_Scroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {form.RemDLLTrackBar, EventArgs.Empty}))
+            Raise(form, "RemDLLTrackBar_Scroll", form.RemDLLTrackBar)
         Next
         Assert.Equal(2, HKLM("SYSTEM\CurrentControlSet\Control\Session Manager").GetValue("CWDIllegalInDllSearch"))
         For Each picture In {form.SEHOPPicture, form.RDPPicture, form.AHCIPicture, form.TrimPicture}

@@ -165,6 +165,11 @@ Public Class StandInFixture
         Return Microsoft.Win32.Registry.LocalMachine.OpenSubKey(key, True)
     End Function
 
+    ''' <summary>Raises the form's handler of an event that a user's choice raises (Scroll, SelectionChangeCommitted).</summary>
+    Public Shared Sub Raise(ByVal form As Form, ByVal handler As String, ByVal sender As Control)
+        OnUi(Sub() form.GetType().GetMethod(handler, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, {sender, EventArgs.Empty}))
+    End Sub
+
     Public Shared Sub ClickLink(ByVal link As LinkLabel)
         OnUi(Sub() link.GetType().GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))}))
     End Sub

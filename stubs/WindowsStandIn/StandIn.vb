@@ -18,6 +18,7 @@ Public Class StandIn
         h.Patch(GetType(AppDomain).GetMethod("GetAssemblies"), postfix:=New HarmonyMethod(GetType(StandIn), NameOf(AssembliesPostfix)))
         h.Patch(GetType(Process).GetMethod("StartWithShellExecuteEx", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ShellOpenPrefix)))
         h.Patch(GetType(Process).GetMethod("StartWithCreateProcess", BindingFlags.NonPublic Or BindingFlags.Instance), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(ArgumentsPrefix)))
+        h.Patch(GetType(Directory).GetMethod("GetDirectories", {GetType(String), GetType(String), GetType(SearchOption)}), postfix:=New HarmonyMethod(GetType(StandIn), NameOf(DirectoriesPostfix)))
         h.Patch(GetType(Devices.Network).GetMethod("DownloadFile", {GetType(String), GetType(String), GetType(String), GetType(String), GetType(Boolean), GetType(Integer), GetType(Boolean), GetType(FileIO.UICancelOption)}), prefix:=New HarmonyMethod(GetType(StandIn), NameOf(DownloadPrefix)))
         h.Patch(GetType(Interaction).GetMethod("GetObject"), prefix:=New HarmonyMethod(GetType(Wmi), NameOf(Wmi.GetObjectPrefix)))
         Dim version As New Version(If(Environment.GetEnvironmentVariable("WP_WINDOWS_VERSION"), "6.0.6002"))
@@ -29,6 +30,12 @@ Public Class StandIn
         __result = Environment.GetEnvironmentVariable("SystemRoot") & "\System32"
         Return False
     End Function
+
+    ''' <summary>Names the found folders path\name, as Windows does, where Mono writes path/name.</summary>
+    Private Shared Sub DirectoriesPostfix(ByVal __0 As String, ByRef __result As String())
+        Dim given As String = __0
+        __result = Array.ConvertAll(__result, Function(d) If(d.StartsWith(given & "/"), given & "\" & d.Substring(given.Length + 1), d))
+    End Sub
 
     Private Shared Sub AssembliesPostfix(ByRef __result As Assembly())
         __result = Array.FindAll(__result, Function(a) Not a.IsDynamic AndAlso a.Location <> "")
