@@ -97,6 +97,7 @@ Public Class StandIn
                 Else
                     key.SetValue(name, data, RegistryValueKind.String)
                 End If
+                key.Flush()
             End If
         Next
     End Sub
