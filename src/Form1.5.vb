@@ -53,7 +53,7 @@ Partial Public Class Form1
             Select Case CStr(Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\Session Manager").GetValue("CWDIllegalInDllSearch", ""))
                 Case "0"
                     RemDLLTrackBar.Value = 1
-                Case "0xFFFFFFFF"
+                Case "0xFFFFFFFF", "-1"
                     RemDLLTrackBar.Value = 2
                 Case "1"
                     RemDLLTrackBar.Value = 3
@@ -110,13 +110,15 @@ Partial Public Class Form1
         Process.Start("fsutil", "behavior set disabledeletenotify " & If(TrimBox.Checked, "0", "1")).WaitForExit()
     End Sub
 
-    Private Sub DragNumeric_Click(sender As Object, e As EventArgs) Handles DragNumeric.Click
+    Private Sub DragNumeric_Click(sender As Object, e As EventArgs) Handles DragNumeric.Click, DragNumeric.ValueChanged
+        If Special_loaded = False Then Return
         Dim desktop As RegistryKey = Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True)
         desktop.SetValue("DragHeight", DragNumeric.Value.ToString)
         desktop.SetValue("DragWidth", DragNumeric.Value.ToString)
     End Sub
 
-    Private Sub MenuDelayNumeric_Click(sender As Object, e As EventArgs) Handles MenuDelayNumeric.Click
+    Private Sub MenuDelayNumeric_Click(sender As Object, e As EventArgs) Handles MenuDelayNumeric.Click, MenuDelayNumeric.ValueChanged
+        If Special_loaded = False Then Return
         Registry.CurrentUser.OpenSubKey("Control Panel\Desktop", True).SetValue("MenuShowDelay", MenuDelayNumeric.Value.ToString)
     End Sub
 
@@ -150,7 +152,9 @@ Partial Public Class Form1
             Return
         End If
         need_hive_unload = True
-        Registry.LocalMachine.OpenSubKey("other_system\MountedDevices", True).DeleteValue("\DosDevices\" & Environment.GetEnvironmentVariable("SystemDrive"), False)
+        Using mounted_devices As RegistryKey = Registry.LocalMachine.OpenSubKey("other_system\MountedDevices", True)
+            mounted_devices.DeleteValue("\DosDevices\" & Environment.GetEnvironmentVariable("SystemDrive"), False)
+        End Using
         MsgBox("Done. The other Windows installation will no longer mount this system's drive, so it can no longer delete this system's restore points.", MsgBoxStyle.Information, My.Application.Info.Title)
     End Sub
 
