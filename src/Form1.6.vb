@@ -46,7 +46,8 @@ Partial Public Class Form1
                 Next
                 AdapterComboBox.SelectedIndex = 0
 
-                Me.DNSTextBox.Text = "Description: " & adapters(0).Description & vbCrLf & "Type: " & adapters(0).NetworkInterfaceType.ToString & vbCrLf & "Status: " & adapters(0).OperationalStatus.ToString & vbCrLf & "ID: " & adapters(0).Id
+                Dim selected As NetworkInterface = Array.Find(adapters, Function(n) n.Description = CStr(AdapterComboBox.SelectedItem))
+                Me.DNSTextBox.Text = "Description: " & selected.Description & vbCrLf & "Type: " & selected.NetworkInterfaceType.ToString & vbCrLf & "Status: " & selected.OperationalStatus.ToString & vbCrLf & "ID: " & selected.Id
                 adapter = ""
                 Me.DisplayDnsAddresses(adapter)
                 Me.DNSTextBox.Text = "DNS Addresses: " & adapter & vbCrLf & DNSTextBox.Text

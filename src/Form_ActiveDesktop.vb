@@ -72,7 +72,7 @@ Public Class Form_ActiveDesktop
         ' The placeholder is dropped and the new item selected instead, so later additions still
         ' find a selected item in this group.
         If Me.MainListView.Groups(Me.MainListView.SelectedItems(0).Group.Name).Items.ContainsKey("Click") = True Then
-            Me.MainListView.Groups(Me.MainListView.SelectedItems(0).Group.Name).Items.RemoveByKey("Click")
+            Me.MainListView.Groups(Me.MainListView.SelectedItems(0).Group.Name).Items("Click").Remove()
             Me.MainListView.Items(List_View_Item.Text).Selected = True
         End If
     End Sub

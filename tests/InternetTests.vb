@@ -15,6 +15,7 @@ Public Class InternetTests
         Dim form = Internet()
         Assert.DoesNotContain("lo", form.AdapterComboBox.Items.Cast(Of String)())
         Assert.StartsWith("DNS Addresses: ", form.DNSTextBox.Text)
+        Assert.Contains("Description: " & form.AdapterComboBox.SelectedItem & vbCrLf, form.DNSTextBox.Text)
         Assert.Equal("Original / Custom", form.DNSComboBox.SelectedItem)
         Assert.Equal("MVPS", form.HostsComboBox.SelectedItem)
         Raise(form, "HostsComboBox_SelectionChangeCommitted", form.HostsComboBox)

@@ -80,6 +80,8 @@ Public Class RestorePointTests
                  list.Groups("Backups").Items(0).Selected = True
                  Answer("D:\*.bak")
                  dialog.AddButton.PerformClick()
+                 Assert.False(list.Items.ContainsKey("Click"))
+                 Assert.True(list.Items("D:\*.bak").Selected)
                  dialog.ApplyButton.PerformClick()
              End Sub)
         Assert.Equal({"$UserProfile$\AppData\Local\Microsoft\Outlook\*.ost", "C:\big.dat"}, HKLM(Snapshot).GetValue("OutlookOST"))
