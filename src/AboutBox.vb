@@ -79,6 +79,8 @@ Public NotInheritable Class AboutBox
         licText.ScrollBars = ScrollBars.Vertical
         licform.Controls.Add(licText)
         licform.ShowDialog()
+        licform.Dispose()
+        licfont.Dispose()
     End Sub
 
     Private Sub VersionButton_Click(sender As System.Object, e As System.EventArgs) Handles VersionButton.Click

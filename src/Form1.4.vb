@@ -23,6 +23,7 @@ Partial Public Class Form1
             Cursor = Cursors.WaitCursor
             Dim TcpLive As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\services\Tcpip\Parameters", True)
             Dim Path As String = CType(TcpLive.GetValue("DataBasePath"), String)
+            TcpLive.Close()
             FileIO.FileSystem.CopyFile(Path & "\HOSTS", My.Application.Info.DirectoryPath & "\Hosts_default", True)
             Dim adaptersl As NetworkInterface() = NetworkInterface.GetAllNetworkInterfaces()
             Dim s(adaptersl.Length - 1, 2) As String, I As Integer = 0
@@ -144,6 +145,7 @@ Partial Public Class Form1
         '/ UAC SECURITY POLICIES
 
         ' EXPLORER CONFIGURATION POLICIES
+        CurrentKey?.Close()
         CurrentKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
         ExplorerGroup.Controls.Clear()
         ExplorerGroup.Controls.AddRange({RegExpActDeskForceBox, RegExpActDeskBox, LinkLabel1, RegExpNoADChangesBox, RegExpRemADOptBox})
@@ -165,6 +167,7 @@ Partial Public Class Form1
         '/ EXPLORER CONFIGURATION POLICIES
 
         ' LOGON SCREEN
+        CurrentKey?.Close()
         CurrentKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)
         For Each regobj In RegLogGroup.Controls
             Try
@@ -183,6 +186,7 @@ Partial Public Class Form1
         Next
         '/ LOGON SCREEN
         '/ ENABLE FILE DELETE CONFIRMATION
+        CurrentKey?.Close()
         CurrentKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
         Try
             If CurrentKey.GetValue("ConfirmFileDelete") = "1" Then
@@ -196,6 +200,7 @@ Partial Public Class Form1
         Finally
             ExplorerGroup.Controls.AddRange({ExpDelDisabledRadio, ExpDelOFFRadio, ExpDelONRadio, LockDelLabel})
         End Try
+        CurrentKey?.Close()
         '/ ENABLE FILE DELETE CONFIRMATION
         '/ LOADING POLICIES
         Me.Cursor = Cursors.Arrow
@@ -211,14 +216,15 @@ Partial Public Class Form1
             Case CheckState.Unchecked
                 polkey.SetValue("ConsentPromptBehaviorAdmin", "0", RegistryValueKind.DWord)
         End Select
+        polkey.Close()
     End Sub
     Private Sub RegSecLegalNoticeCapButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegSecLegalNoticeCapButton.Click
         Dim polkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)
-        polkey.SetValue("legalnoticecaption", InputBox("Please enter the caption of the notice:", "Legal Notice Caption", polkey.GetValue("legalnoticecaption").ToString), RegistryValueKind.String)
+        polkey.SetValue("legalnoticecaption", InputBox("Please enter the caption of the notice:", "Legal Notice Caption", polkey.GetValue("legalnoticecaption", "").ToString), RegistryValueKind.String)
     End Sub
     Private Sub RegSecLegalNoticeTxtButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RegSecLegalNoticeTxtButton.Click
         Dim polkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\System", True)
-        polkey.SetValue("legalnoticetext", InputBox("Please enter the text of the notice:", "Legal Notice Text", polkey.GetValue("legalnoticetext").ToString), RegistryValueKind.String)
+        polkey.SetValue("legalnoticetext", InputBox("Please enter the text of the notice:", "Legal Notice Text", polkey.GetValue("legalnoticetext", "").ToString), RegistryValueKind.String)
     End Sub
     Private Sub ExpDelRadio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExpDelDisabledRadio.Click, ExpDelOFFRadio.Click, ExpDelONRadio.Click
         Dim polkey As Microsoft.Win32.RegistryKey = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Policies\Explorer", True)
@@ -246,6 +252,7 @@ Partial Public Class Form1
             Else
                 polkey.SetValue(CStr(sender.Tag), "1", RegistryValueKind.DWord)
             End If
+            polkey.Close()
         End Try
     End Sub
     Private Sub PolUACToggleHandler(ByVal sender As CheckBox, ByVal e As System.EventArgs)
@@ -263,6 +270,7 @@ Partial Public Class Form1
             Else
                 polkey.SetValue(CStr(sender.Tag), "1", RegistryValueKind.DWord)
             End If
+            polkey.Close()
         End Try
     End Sub
     Private Sub PolExplorerToggleHandler(ByVal sender As CheckBox, ByVal e As System.EventArgs)
@@ -280,6 +288,7 @@ Partial Public Class Form1
             Else
                 polkey.SetValue(CStr(sender.Tag), "1", RegistryValueKind.DWord)
             End If
+            polkey.Close()
         End Try
     End Sub
 #End Region

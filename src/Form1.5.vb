@@ -30,7 +30,7 @@ Partial Public Class Form1
                 RemDLLStatusLabel.Text = "Current status: Windows default DLL loading"
                 RemDLLStatusLabel.ForeColor = System.Drawing.Color.IndianRed
             Case 2
-                remcurdirreg.SetValue("CWDIllegalInDllSearch", "0xFFFFFFFF")
+                remcurdirreg.SetValue("CWDIllegalInDllSearch", &HFFFFFFFF, RegistryValueKind.DWord)
                 RemDLLStatusLabel.Text = "Current status: Not loading current directory DLLs"
                 RemDLLStatusLabel.ForeColor = System.Drawing.Color.DarkGreen
             Case 3
@@ -42,6 +42,7 @@ Partial Public Class Form1
                 RemDLLStatusLabel.Text = "Current status: All remote DLL loading blocked"
                 RemDLLStatusLabel.ForeColor = System.Drawing.Color.DarkGreen
         End Select
+        remcurdirreg.Close()
     End Sub
 
     Private Sub SpecialPage_Enter(sender As Object, e As EventArgs) Handles SpecialPage.Enter
@@ -251,6 +252,7 @@ Partial Public Class Form1
                 start.Arguments = "/online /Cleanup-Image /SpSuperseded"
             Case Else
                 MsgBox("Only for Windows Vista SP1 & 2, Windows Server 2008 SP2 & R2 SP1 and Windows 7 SP1.")
+                Return
         End Select
         'Actually run check.
         check.StartInfo = start
@@ -260,7 +262,7 @@ Partial Public Class Form1
             ' Freed space is recorded only when the tool started and exited without an exception.
             space_has_been_freed()
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Application.Info.Title)
         End Try
     End Sub
 
@@ -276,11 +278,13 @@ Partial Public Class Form1
         start.CreateNoWindow = True
         msizap.StartInfo = start
         msizap.Start()
+        ' The output is read before waiting, so a long log cannot fill the pipe and block the tool.
+        Dim zaplog As String = msizap.StandardOutput.ReadToEnd()
         msizap.WaitForExit()
         ' The message text names this run's target: orphaned Windows Installer entries. The second
         ' run handles rollback data.
         If MsgBox("Windows Installer Orphaned entries cleaning complete. Do you want to see the log?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-            File.WriteAllText(My.Application.Info.DirectoryPath & "\msizaplog.txt", msizap.StandardOutput.ReadToEnd().ToString)
+            File.WriteAllText(My.Application.Info.DirectoryPath & "\msizaplog.txt", zaplog)
             System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\msizaplog.txt")
         End If
         If RollbackBox.Checked Then
@@ -288,9 +292,10 @@ Partial Public Class Form1
             ' first run is overwritten.
             msizap.StartInfo.Arguments = "!s"
             msizap.Start()
+            zaplog = msizap.StandardOutput.ReadToEnd()
             msizap.WaitForExit()
             If MsgBox("Windows Installer Rollback data cleaning complete. Do you want to see the log?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                File.WriteAllText(My.Application.Info.DirectoryPath & "\msizaplog.txt", msizap.StandardOutput.ReadToEnd().ToString)
+                File.WriteAllText(My.Application.Info.DirectoryPath & "\msizaplog.txt", zaplog)
                 System.Diagnostics.Process.Start(My.Application.Info.DirectoryPath & "\msizaplog.txt")
             End If
         End If
@@ -299,7 +304,7 @@ Partial Public Class Form1
 
     Private Sub HibernateDButton_Click(sender As System.Object, e As System.EventArgs) Handles HibernateDButton.Click
         Dim power As New System.Diagnostics.Process
-        Dim start As New System.Diagnostics.ProcessStartInfo("powercfg.exe", "/hibernate off > c:\list.txt")
+        Dim start As New System.Diagnostics.ProcessStartInfo("powercfg.exe", "/hibernate off")
         start.RedirectStandardOutput = True
         start.UseShellExecute = False
         start.CreateNoWindow = True
@@ -314,7 +319,7 @@ Partial Public Class Form1
 
     Private Sub HibernateEButton_Click(sender As System.Object, e As System.EventArgs) Handles HibernateEButton.Click
         Dim power As New System.Diagnostics.Process
-        Dim start As New System.Diagnostics.ProcessStartInfo("powercfg.exe", "/hibernate on>c:\route.txt")
+        Dim start As New System.Diagnostics.ProcessStartInfo("powercfg.exe", "/hibernate on")
         start.RedirectStandardOutput = True
         start.UseShellExecute = False
         start.CreateNoWindow = True
@@ -523,14 +528,15 @@ Partial Public Class Form1
 
     Private Sub VSSCheckButton_Click(sender As System.Object, e As System.EventArgs) Handles VSSCheckButton.Click
         Dim listcr As New System.Diagnostics.Process
-        Dim start As New System.Diagnostics.ProcessStartInfo("vssadmin", "list writers>c:\list.txt")
+        Dim start As New System.Diagnostics.ProcessStartInfo("vssadmin", "list writers")
         start.RedirectStandardOutput = True
         start.UseShellExecute = False
         start.CreateNoWindow = True
         listcr.StartInfo = start
         listcr.Start()
+        Dim writers As String = listcr.StandardOutput.ReadToEnd()
         listcr.WaitForExit()
-        MsgBox(listcr.StandardOutput.ReadToEnd(), MsgBoxStyle.Information)
+        MsgBox(writers, MsgBoxStyle.Information)
     End Sub
 
     Private Sub VSSExcludeButton_Click(sender As System.Object, e As System.EventArgs) Handles VSSExcludeButton.Click

@@ -58,6 +58,7 @@ Partial Public Class Form1
 
                 regKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\services\Tcpip\Parameters", True)
                 hfilename = regKey.GetValue("DataBasePath")
+                regKey.Close()
                 hosts = My.Computer.FileSystem.ReadAllText(hfilename & "\HOSTS")
 
                 If hosts.Contains("hpHosts") Then
@@ -112,6 +113,7 @@ Partial Public Class Form1
             ProcessInfo.CreateNoWindow = True
             myproc.StartInfo = ProcessInfo
             hfilename = regKey.GetValue("DataBasePath")
+            regKey.Close()
             If download Then
                 My.Computer.Network.DownloadFile(download_address, finaladdress, "anonymous", "user@mail.example", True, 10000, True, FileIO.UICancelOption.ThrowException)
             Else : finaladdress = download_address
@@ -125,6 +127,11 @@ Partial Public Class Form1
             End If
 
             If download Then
+                ' A filter only sends names to this computer or nowhere; a list that sends one elsewhere
+                ' would redirect it, so it is not applied.
+                For Each entry As String In File.ReadAllLines(finaladdress)
+                    If entry.Trim() <> "" AndAlso Not entry.Trim().StartsWith("#") AndAlso Array.IndexOf({"127.0.0.1", "0.0.0.0", "::1"}, entry.Trim().Split(" "c, ControlChars.Tab)(0)) < 0 Then Throw New InvalidDataException("The " & host_filename & " filter was not applied, because it sends a name elsewhere than this computer: " & entry.Trim())
+                Next
                 FileIO.FileSystem.CopyFile(finaladdress, My.Application.Info.DirectoryPath & "\" & host_filename & "_current.txt", True)
             End If
 
@@ -178,58 +185,63 @@ Partial Public Class Form1
 
         Dim finaladdress, fileaddress_current As String
 
-        finaladdress = My.Application.Info.DirectoryPath & "\hpHosts_fresh.txt"
-        fileaddress_current = finaladdress.Replace("_fresh.txt", "_current.txt")
-        My.Computer.Network.DownloadFile("http://support.it-mate.co.uk/downloads/HOSTS.txt", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
-        Dim hphosts_fresh As New System.IO.FileInfo(finaladdress)
-        Dim hphosts_curr As New System.IO.FileInfo(fileaddress_current)
+        Try
+            finaladdress = My.Application.Info.DirectoryPath & "\hpHosts_fresh.txt"
+            fileaddress_current = finaladdress.Replace("_fresh.txt", "_current.txt")
+            My.Computer.Network.DownloadFile("http://support.it-mate.co.uk/downloads/HOSTS.txt", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
+            Dim hphosts_fresh As New System.IO.FileInfo(finaladdress)
+            Dim hphosts_curr As New System.IO.FileInfo(fileaddress_current)
 
-        finaladdress = My.Application.Info.DirectoryPath & "\MVPS_fresh.txt"
-        fileaddress_current = finaladdress.Replace("_fresh.txt", "_current.txt")
-        My.Computer.Network.DownloadFile("http://winhelp2002.mvps.org/hosts.txt", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
-        Dim mvps_fresh As New System.IO.FileInfo(finaladdress)
-        Dim mvps_curr As New System.IO.FileInfo(fileaddress_current)
+            finaladdress = My.Application.Info.DirectoryPath & "\MVPS_fresh.txt"
+            fileaddress_current = finaladdress.Replace("_fresh.txt", "_current.txt")
+            My.Computer.Network.DownloadFile("http://winhelp2002.mvps.org/hosts.txt", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
+            Dim mvps_fresh As New System.IO.FileInfo(finaladdress)
+            Dim mvps_curr As New System.IO.FileInfo(fileaddress_current)
 
-        finaladdress = My.Application.Info.DirectoryPath & "\PGL_fresh.txt"
-        fileaddress_current = finaladdress.Replace("_fresh.txt", "_current.txt")
-        My.Computer.Network.DownloadFile("http://pgl.yoyo.org/as/serverlist.php?hostformat=hosts&showintro=0&startdate[day]=&startdate[month]=&startdate[year]=&mimetype=plaintext", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
-        Dim pgl_fresh As New System.IO.FileInfo(finaladdress)
-        Dim pgl_curr As New System.IO.FileInfo(fileaddress_current)
-        str = My.Computer.FileSystem.ReadAllText(finaladdress)
-        str = str.Replace("127.0.0.1", vbCrLf & "127.0.0.1")
-        str = str.Replace("#", vbCrLf & "#")
-        My.Computer.FileSystem.WriteAllText(finaladdress, str, False)
+            finaladdress = My.Application.Info.DirectoryPath & "\PGL_fresh.txt"
+            fileaddress_current = finaladdress.Replace("_fresh.txt", "_current.txt")
+            My.Computer.Network.DownloadFile("http://pgl.yoyo.org/as/serverlist.php?hostformat=hosts&showintro=0&startdate[day]=&startdate[month]=&startdate[year]=&mimetype=plaintext", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
+            Dim pgl_fresh As New System.IO.FileInfo(finaladdress)
+            Dim pgl_curr As New System.IO.FileInfo(fileaddress_current)
+            str = My.Computer.FileSystem.ReadAllText(finaladdress)
+            str = str.Replace("127.0.0.1", vbCrLf & "127.0.0.1")
+            str = str.Replace("#", vbCrLf & "#")
+            My.Computer.FileSystem.WriteAllText(finaladdress, str, False)
 
-        'existing hphosts update check:
-        If Not System.IO.File.Exists(hphosts_curr.FullName) Then
-            hphosts_upd = True
-            updates_for = updates_for & "   - hpHosts" & vbCrLf
-            System.IO.File.Copy(hphosts_fresh.FullName, hphosts_curr.FullName, True)
-        ElseIf (hphosts_curr.Length <> hphosts_fresh.Length) Then
-            hphosts_upd = True
-            updates_for = updates_for & "   - hpHosts" & vbCrLf
-        End If
+            'existing hphosts update check:
+            If Not System.IO.File.Exists(hphosts_curr.FullName) Then
+                hphosts_upd = True
+                updates_for = updates_for & "   - hpHosts" & vbCrLf
+                System.IO.File.Copy(hphosts_fresh.FullName, hphosts_curr.FullName, True)
+            ElseIf (hphosts_curr.Length <> hphosts_fresh.Length) Then
+                hphosts_upd = True
+                updates_for = updates_for & "   - hpHosts" & vbCrLf
+            End If
 
-        'existing mvps update check:
-        If Not System.IO.File.Exists(mvps_curr.FullName) Then
-            mvps_upd = True
-            updates_for = updates_for & "   - MVPS" & vbCrLf
-            System.IO.File.Copy(mvps_fresh.FullName, mvps_curr.FullName, True)
-        ElseIf (mvps_curr.Length <> mvps_fresh.Length) Then
-            mvps_upd = True
-            updates_for = updates_for & "   - MVPS" & vbCrLf
-        End If
+            'existing mvps update check:
+            If Not System.IO.File.Exists(mvps_curr.FullName) Then
+                mvps_upd = True
+                updates_for = updates_for & "   - MVPS" & vbCrLf
+                System.IO.File.Copy(mvps_fresh.FullName, mvps_curr.FullName, True)
+            ElseIf (mvps_curr.Length <> mvps_fresh.Length) Then
+                mvps_upd = True
+                updates_for = updates_for & "   - MVPS" & vbCrLf
+            End If
 
-        'existing pgl update check:
-        If Not System.IO.File.Exists(pgl_curr.FullName) Then
-            pgl_upd = True
-            updates_for = updates_for & "   - PGL" & vbCrLf
-            System.IO.File.Copy(pgl_fresh.FullName, pgl_curr.FullName, True)
-        ElseIf (pgl_curr.Length <> pgl_fresh.Length) Then
-            pgl_upd = True
-            updates_for = updates_for & "   - PGL" & vbCrLf
-        End If
-
+            'existing pgl update check:
+            If Not System.IO.File.Exists(pgl_curr.FullName) Then
+                pgl_upd = True
+                updates_for = updates_for & "   - PGL" & vbCrLf
+                System.IO.File.Copy(pgl_fresh.FullName, pgl_curr.FullName, True)
+            ElseIf (pgl_curr.Length <> pgl_fresh.Length) Then
+                pgl_upd = True
+                updates_for = updates_for & "   - PGL" & vbCrLf
+            End If
+        Catch ex As Exception
+            Me.Cursor = Windows.Forms.Cursors.Arrow
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End Try
 
         Me.Cursor = Windows.Forms.Cursors.Arrow
         If hphosts_upd Or mvps_upd Or pgl_upd Then
@@ -259,6 +271,10 @@ Partial Public Class Form1
                         dns_servers(1) = dns_addr(us_id, 1)
                     End If
                 Next
+                If dns_servers(0) = Nothing Then
+                    MsgBox("There are no original DNS settings saved for this adapter.", MsgBoxStyle.Exclamation, My.Application.Info.Title)
+                    Exit Sub
+                End If
 
                 If dns_servers(0) = "192.168.2.1" Or dns_servers(0) = "192.168.1.1" Then
                     set_dynamic_dns()
@@ -359,7 +375,7 @@ Partial Public Class Form1
         Dim OSVer As Version
         OSVer = Environment.OSVersion.Version
 
-        If (OSVer.Major >= 6 And OSVer.Minor >= 1) Then 'Windows 7 and above Win32 objects:
+        If OSVer >= New Version(6, 1) Then 'Windows 7 and above Win32 objects:
             Dim MC As New ManagementClass("Win32_NetworkAdapterConfiguration")
             Dim MOC As ManagementObjectCollection = MC.GetInstances()
 

@@ -173,7 +173,7 @@ Partial Class Form1
             res.StartInfo.UseShellExecute = True
             res.StartInfo.CreateNoWindow = False
             res.StartInfo.FileName = "regedit"
-            res.StartInfo.Arguments = "/s " & My.Application.Info.DirectoryPath & "\NewFolderFix.reg"
+            res.StartInfo.Arguments = "/s """ & My.Application.Info.DirectoryPath & "\NewFolderFix.reg"""
 
             res.Start()
             res.WaitForExit()

@@ -56,16 +56,18 @@ Public Class Form_ActiveDesktop
                 Me.MainListView.Items.Add(List_View_Item)
             Next
         Next
+        FilesNotToSnapshot.Close()
     End Sub
 
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         If Me.MainListView.SelectedItems.Count = 0 Then Exit Sub
         ' The group is recorded so that Apply rewrites its whole value from the list.
-        If to_be_changed.Contains(Me.MainListView.SelectedItems(0).Group.Name.ToString) = False Then
+        If (vbCrLf & to_be_changed).Contains(vbCrLf & Me.MainListView.SelectedItems(0).Group.Name.ToString & vbCrLf) = False Then
             to_be_changed &= Me.MainListView.SelectedItems(0).Group.Name.ToString & vbCrLf
         End If
         Dim List_View_Item As New ListViewItem
         List_View_Item.Name = InputBox("Please enter the exclusion file. The item will be assigned to the Group currently selected in the list.  Read the instructions above the list for instructions.", "Add New Exclusion")
+        If List_View_Item.Name = "" Then Exit Sub
         List_View_Item.Text = List_View_Item.Name
         List_View_Item.Group = Me.MainListView.SelectedItems(0).Group
         Me.MainListView.Items.Add(List_View_Item)
@@ -137,6 +139,7 @@ Public Class Form_ActiveDesktop
                     Next
                     Array.Resize(values_array, values_array.Length - 1)
                     FilesNotToSnapshot.SetValue(group_to_be_changed, values_array, RegistryValueKind.MultiString)
+                    FilesNotToSnapshot.Close()
                 Else
                     ' A group that was removed from the list or emptied of items is queued for
                     ' deletion, so its registry value is removed rather than written empty.
@@ -153,6 +156,7 @@ Public Class Form_ActiveDesktop
                 ' an error.
                 FilesNotToSnapshot.DeleteValue(Group, False)
             Next
+            FilesNotToSnapshot.Close()
         End If
     End Sub
 End Class

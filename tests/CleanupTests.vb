@@ -57,7 +57,7 @@ Public Class CleanupTests
         Logged("powercfg.exe /hibernate on")
         Logged("vssadmin delete shadows /all" & vbLf & "vssadmin list writers")
         Assert.StartsWith("In the window that will open", Said()(0))
-        Assert.StartsWith("Operation complete.", Said()(1))
+        Assert.Equal({"Operation complete." & vbNewLine & vbNewLine, "Operation complete." & vbNewLine & vbNewLine}, Said().Skip(1).Take(2))
         Assert.Contains("Writer name: 'System Writer'", Said()(3))
         Close(form)
     End Sub
@@ -79,16 +79,22 @@ Public Class CleanupTests
 
     <Fact>
     Public Sub CleanWindowsInstallerRunsMsizapAndShowsTheLog()
+        Dim installer = Path.Combine(Windir, "Installer")
+        Directory.CreateDirectory(installer)
+        For i = 1 To 1000
+            File.WriteAllText(Path.Combine(installer, i.ToString("x8") & "-cached-package.msi"), "")
+        Next
         Dim form = Cleanup()
         Answer(MsgBoxResult.Yes, MsgBoxResult.No)
-        OnUi(Sub()
-                 form.RollbackBox.Checked = True
-                 form.InstallerButton.PerformClick()
-             End Sub)
+        OnUi(Sub() form.RollbackBox.Checked = True)
+        PostUi(Sub() form.InstallerButton.PerformClick())
+        WaitFor(Function() Said().Length = 2, "both runs of msizap")
+        Assert.Empty(Directory.GetFiles(installer))
         Logged("msizap.exe !g" & vbLf)
         Logged("msizap.exe !s")
         Logged("xdg-open " & Folder & "/msizaplog.txt")
         Assert.Contains("(!g)", File.ReadAllText(Path.Combine(Folder, "msizaplog.txt")))
+        Assert.Contains("000003e8-cached-package.msi", File.ReadAllText(Path.Combine(Folder, "msizaplog.txt")))
         Close(form)
     End Sub
 

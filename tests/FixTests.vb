@@ -39,7 +39,7 @@ Public Class FixTests
     <Fact>
     Public Sub NewFolderFixImportsTheRegFileAndInstallsTheInf()
         Dim windir = Environment.GetEnvironmentVariable("windir")
-        Run(Function(f) f.NewFolderButton)
+        Assert.DoesNotContain("Cannot import", Run(Function(f) f.NewFolderButton))
         Logged("regedit /s " & Folder & "/NewFolderFix.reg" & vbLf & "rundll32.exe setupapi,InstallHinfSection DefaultInstall 132 " & windir & "/NewFolderFix2.inf")
         Assert.True(File.Exists(Path.Combine(windir, "NewFolderFix2.inf")))
         File.Move(Path.Combine(Folder, "NewFolderFix2.inf"), Path.Combine(Folder, "inf.bak"))

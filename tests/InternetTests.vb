@@ -53,6 +53,27 @@ Public Class InternetTests
     End Sub
 
     <Fact>
+    Public Sub AFilterThatSendsANameElsewhereIsNotApplied()
+        Dim hphosts = Path.Combine(Web, "support.it-mate.co.uk", "downloads", "HOSTS.txt")
+        Dim list = File.ReadAllText(hphosts)
+        Dim before = File.ReadAllText(Hosts)
+        File.AppendAllText(hphosts, "192.0.2.7" & vbTab & "bank.example" & vbCrLf)
+        Try
+            Dim form = Internet()
+            OnUi(Sub()
+                     form.HostsComboBox.SelectedItem = "hpHosts"
+                     form.HostApplyButton.PerformClick()
+                 End Sub)
+            Assert.Equal(before, File.ReadAllText(Hosts))
+            Assert.EndsWith("elsewhere than this computer: 192.0.2.7" & vbTab & "bank.example", Said()(0))
+            Assert.DoesNotContain("net stop", Log())
+            Close(form)
+        Finally
+            File.WriteAllText(hphosts, list)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CheckForFilterUpdatesNamesTheListsThatChanged()
         For Each list In {"hpHosts", "MVPS", "PGL"}
             File.Delete(Path.Combine(Folder, list & "_current.txt"))
@@ -69,6 +90,16 @@ Public Class InternetTests
         OnUi(Sub() form.HostUpdButton.PerformClick())
         Assert.Contains("   - MVPS" & vbCrLf & "Select", Said()(0))
         Assert.DoesNotContain("hpHosts", Said()(0))
+        Dim pgl = Path.Combine(Web, "pgl.yoyo.org", "as", "serverlist.php")
+        File.Move(pgl, pgl & ".gone")
+        Answer()
+        Try
+            OnUi(Sub() form.HostUpdButton.PerformClick())
+        Finally
+            File.Move(pgl & ".gone", pgl)
+        End Try
+        Assert.Contains("404", Said()(0))
+        Assert.Equal(Cursors.Arrow, form.Cursor)
         Close(form)
     End Sub
 

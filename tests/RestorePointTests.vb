@@ -75,9 +75,12 @@ Public Class RestorePointTests
                  list.Groups("WUA").Items(0).Selected = True
                  Answer(MsgBoxResult.Ok)
                  dialog.DelGroupButton.PerformClick()
-                 Answer("Backups")
+                 Answer("Outlook")
                  dialog.GroupButton.PerformClick()
-                 list.Groups("Backups").Items(0).Selected = True
+                 list.Groups("Outlook").Items(0).Selected = True
+                 Answer("")
+                 dialog.AddButton.PerformClick()
+                 Assert.True(list.Items.ContainsKey("Click"))
                  Answer("D:\*.bak")
                  dialog.AddButton.PerformClick()
                  Assert.False(list.Items.ContainsKey("Click"))
@@ -85,18 +88,18 @@ Public Class RestorePointTests
                  dialog.ApplyButton.PerformClick()
              End Sub)
         Assert.Equal({"$UserProfile$\AppData\Local\Microsoft\Outlook\*.ost", "C:\big.dat"}, HKLM(Snapshot).GetValue("OutlookOST"))
-        Assert.Equal({"D:\*.bak"}, HKLM(Snapshot).GetValue("Backups"))
+        Assert.Equal({"D:\*.bak"}, HKLM(Snapshot).GetValue("Outlook"))
         Assert.Null(HKLM(Snapshot).GetValue("WUA"))
         Assert.Null(HKLM(Snapshot).GetValue("FVE"))
         OnUi(Sub() dialog.CloseButton.PerformClick())
         PostUi(Sub() form.VSSExcludeButton.PerformClick())
         dialog = OpenForm(Of WindowsPolisher.Form_ActiveDesktop)(Function(d) Not d Is dialog)
         OnUi(Sub()
-                 dialog.MainListView.Groups("Backups").Items(0).Selected = True
+                 dialog.MainListView.Groups("Outlook").Items(0).Selected = True
                  dialog.DeItemButton.PerformClick()
                  dialog.CloseButton.PerformClick()
              End Sub)
-        Assert.Equal({"D:\*.bak"}, HKLM(Snapshot).GetValue("Backups"))
+        Assert.Equal({"D:\*.bak"}, HKLM(Snapshot).GetValue("Outlook"))
         Close(form)
     End Sub
 End Class

@@ -68,6 +68,9 @@ Public Class SpecialTests
         OnUi(Sub() form.MenuDelayNumeric.DownButton())
         Dim desktop = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Control Panel\Desktop")
         Assert.Equal({CStr(drag), CStr(drag), CStr(form.MenuDelayNumeric.Value)}, {desktop.GetValue("DragHeight"), desktop.GetValue("DragWidth"), desktop.GetValue("MenuShowDelay")})
+        OnUi(Sub() form.RemDLLTrackBar.Value = 2)
+        Raise(form, "RemDLLTrackBar_Scroll", form.RemDLLTrackBar)
+        Assert.Equal(-1, HKLM("SYSTEM\CurrentControlSet\Control\Session Manager").GetValue("CWDIllegalInDllSearch"))
         For Each position In {0, 2, 4}
             OnUi(Sub() form.RemDLLTrackBar.Value = position)
             Raise(form, "RemDLLTrackBar_Scroll", form.RemDLLTrackBar)

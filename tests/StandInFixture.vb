@@ -25,7 +25,7 @@ Public Class StandInFixture
         Dim h As New Harmony("tests")
         h.Patch(GetType(Interaction).GetMethod("MsgBox"), prefix:=New HarmonyMethod(GetType(StandInFixture), NameOf(MsgBoxPrefix)))
         h.Patch(GetType(Interaction).GetMethod("InputBox"), prefix:=New HarmonyMethod(GetType(StandInFixture), NameOf(InputBoxPrefix)))
-        My.Computer.FileSystem.CopyDirectory(Path.Combine(Folder, "..", "..", "..", "..", "stubs", "web"), Web, True)
+        My.Computer.FileSystem.CopyDirectory(Path.Combine(Folder, "..", "..", "..", "..", "..", "stubs", "web"), Web, True)
         WebStandIn.Start(Web, Port)
         Dim ready As New ManualResetEvent(False)
         Dim thread As New Thread(Sub()
