@@ -1,8 +1,3 @@
-Imports System.Management
-Imports System.Threading.Thread
-Imports Microsoft.Win32
-
-
 Partial Public Class Form1
 
     Inherits System.Windows.Forms.Form

@@ -1,6 +1,3 @@
-Imports System.Security.Principal
-Imports System.Management
-
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

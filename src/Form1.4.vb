@@ -1,9 +1,6 @@
 Imports Microsoft.Win32
 Imports System.Net.NetworkInformation
-Imports System
 Imports System.Net
-Imports System.Diagnostics
-Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 

@@ -1,12 +1,5 @@
-Imports System.Security.AccessControl
 Imports System.IO
-Imports System.Resources
-Imports System.Threading
-Imports System.IO.Path
-Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
-Imports System.Management
-Imports System.CodeDom.Compiler
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -2,7 +2,6 @@ Imports Microsoft.Win32
 Imports System.Management
 Imports System.IO
 Imports System.Net.NetworkInformation
-Imports System.Net
 
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form

@@ -1,14 +1,5 @@
-Imports System.ComponentModel.Component
-Imports System.ComponentModel
-Imports Microsoft.Win32
 Imports System.Management
-Imports System.Security.AccessControl
 Imports System.IO
-Imports Microsoft.Win32.Registry
-Imports System.Net
-Imports System.Runtime.InteropServices
-Imports System.Diagnostics
-Imports System.Net.NetworkInformation
 Imports System.Runtime.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
 

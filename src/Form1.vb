@@ -1,5 +1,3 @@
-Imports Microsoft.Win32
-
 <Serializable()> _
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class Form1
