@@ -319,10 +319,10 @@ Partial Public Class Form1
     Private Sub CreateRestorePoint()
         ' in order for this line to work, you must enable systemrestore service and add a reference to system.management
         Try
-            Dim ltest As Object
-            ltest = GetObject("winmgmts:\\.\root\default:Systemrestore")
-            If Not ltest Is Nothing Then
-                If ltest.CreateRestorePoint("Windows Polisher Restore Point", 12, 100) = 0 Then
+            Dim system_restore As Object
+            system_restore = GetObject("winmgmts:\\.\root\default:Systemrestore")
+            If Not system_restore Is Nothing Then
+                If system_restore.CreateRestorePoint("Windows Polisher Restore Point", 12, 100) = 0 Then
                     MsgBox("System Restore Point created successfully.", MsgBoxStyle.Information, Application.ProductName)
                 Else : MsgBox("Could not create restore point!", MsgBoxStyle.Critical, Application.ProductName)
                 End If

@@ -227,15 +227,15 @@ Partial Public Class Form1
 
     Private Sub WinSXSButton_Click(sender As System.Object, e As System.EventArgs) Handles WinSXSButton.Click
         Dim v1 As Version = System.Environment.OSVersion.Version
-        Dim v2 As New Version(Environment.OSVersion.Version.Major, Environment.OSVersion.Version.Minor, Environment.OSVersion.Version.Build)
-        Dim check As New System.Diagnostics.Process
+        Dim os_version As New Version(Environment.OSVersion.Version.Major, Environment.OSVersion.Version.Minor, Environment.OSVersion.Version.Build)
+        Dim cleaner As New System.Diagnostics.Process
         Dim start As New System.Diagnostics.ProcessStartInfo
         start.RedirectStandardOutput = False
         start.UseShellExecute = True
         start.CreateNoWindow = False
-        ' Version equality compares every component, and v2 leaves out the revision, so only
-        ' major.minor.build must match.
-        Select Case v2
+        ' Version equality compares every component, and os_version leaves out the revision, so
+        ' only major.minor.build must match.
+        Select Case os_version
             Case New Version(6, 0, 6001)
                 start.FileName = "VSP1CLN.EXE"
             Case New Version(6, 0, 6002)
@@ -247,11 +247,11 @@ Partial Public Class Form1
                 MsgBox("Only for Windows Vista SP1 & 2, Windows Server 2008 SP2 & R2 SP1 and Windows 7 SP1.")
                 Return
         End Select
-        'Actually run check.
-        check.StartInfo = start
+        'Actually run the cleaner.
+        cleaner.StartInfo = start
         Try
-            check.Start()
-            check.WaitForExit()
+            cleaner.Start()
+            cleaner.WaitForExit()
             ' Freed space is recorded only when the tool started and exited without an exception.
             space_has_been_freed()
         Catch ex As Exception
@@ -347,10 +347,10 @@ Partial Public Class Form1
                 Array.Clear(update_backups_all, Array.IndexOf(update_backups_all, Environment.GetEnvironmentVariable("windir") & "\$NtServicePackUninstall$"), 1)
             End If
             Dim size_freed As Single
-            Dim space_dd As Long = 0
+            Dim backups_size As Long = 0
             For Each update_backup As String In update_backups_all
                 Try
-                    space_dd += DirectorySize(update_backup, True)
+                    backups_size += DirectorySize(update_backup, True)
                 Catch ex As Exception
 
                 End Try
@@ -380,21 +380,21 @@ Partial Public Class Form1
             Next
             ' The reported gain is the size summed before deletion, not a change in drive free
             ' space.
-            size_freed = Convert.ToSingle(Math.Round(space_dd, 0))
+            size_freed = Convert.ToSingle(Math.Round(backups_size, 0))
             MsgBox("Results:" & vbNewLine & vbNewLine & "Backups deleted: " & backups_removed.ToString & " Backups open: " & dirs_open.ToString & vbNewLine & "Disk space gained by deletion: ~" & (size_freed / 1024 / 1024).ToString & "MB", MsgBoxStyle.Information)
             NTUninstallButton.Enabled = True
             NTUninstallButton.Text = "Remove Update Backups"
             If size_freed > 0 Then
                 If FreeSpaceLabel.Text.Contains("(Start an action to free up space)") Then
-                    FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("last action: (Start an action to free up space)", "last action: " & Math.Round(space_dd / 1024 / 1024, 2).ToString & "MB")
+                    FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("last action: (Start an action to free up space)", "last action: " & Math.Round(backups_size / 1024 / 1024, 2).ToString & "MB")
                 Else
-                    FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("last action: " & Math.Round(last_space_diff / 1024 / 1024, 2).ToString & "MB", "last action: " & Math.Round(space_dd / 1024 / 1024, 2).ToString & "MB")
+                    FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("last action: " & Math.Round(last_space_diff / 1024 / 1024, 2).ToString & "MB", "last action: " & Math.Round(backups_size / 1024 / 1024, 2).ToString & "MB")
                 End If
-                FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("in this session: " & Math.Round(space_freed_in_this_session / 1024 / 1024 / 1024, 2).ToString & "GB", "in this session: " & Math.Round((space_freed_in_this_session + space_dd) / 1024 / 1024 / 1024, 2).ToString & "GB")
-                FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("since installation: " & Math.Round(My.Settings.FreedSpace / 1024 / 1024 / 1024, 2).ToString & "GB", "since installation: " & Math.Round((My.Settings.FreedSpace + space_dd) / 1024 / 1024 / 1024, 2).ToString & "GB")
-                last_space_diff = space_dd
-                space_freed_in_this_session += space_dd
-                My.Settings.FreedSpace += space_dd
+                FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("in this session: " & Math.Round(space_freed_in_this_session / 1024 / 1024 / 1024, 2).ToString & "GB", "in this session: " & Math.Round((space_freed_in_this_session + backups_size) / 1024 / 1024 / 1024, 2).ToString & "GB")
+                FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("since installation: " & Math.Round(My.Settings.FreedSpace / 1024 / 1024 / 1024, 2).ToString & "GB", "since installation: " & Math.Round((My.Settings.FreedSpace + backups_size) / 1024 / 1024 / 1024, 2).ToString & "GB")
+                last_space_diff = backups_size
+                space_freed_in_this_session += backups_size
+                My.Settings.FreedSpace += backups_size
                 ' Resetting the baseline here makes the next space_has_been_freed measure only
                 ' from this point.
                 space_free_now = My.Computer.FileSystem.GetDriveInfo(System.Environment.SystemDirectory.Substring(0, 3)).TotalFreeSpace
@@ -510,25 +510,25 @@ Partial Public Class Form1
     End Sub
 
     Private Sub VSSCleanButton_Click(sender As System.Object, e As System.EventArgs) Handles VSSCleanButton.Click
-        Dim slist As New Process
-        slist.StartInfo.FileName = "vssadmin"
+        Dim vssadmin As New Process
+        vssadmin.StartInfo.FileName = "vssadmin"
         ' Removes every shadow copy on the system, not only old ones.
-        slist.StartInfo.Arguments = "delete shadows /all"
-        slist.Start()
-        slist.WaitForExit()
+        vssadmin.StartInfo.Arguments = "delete shadows /all"
+        vssadmin.Start()
+        vssadmin.WaitForExit()
         space_has_been_freed()
     End Sub
 
     Private Sub VSSCheckButton_Click(sender As System.Object, e As System.EventArgs) Handles VSSCheckButton.Click
-        Dim listcr As New System.Diagnostics.Process
+        Dim vssadmin As New System.Diagnostics.Process
         Dim start As New System.Diagnostics.ProcessStartInfo("vssadmin", "list writers")
         start.RedirectStandardOutput = True
         start.UseShellExecute = False
         start.CreateNoWindow = True
-        listcr.StartInfo = start
-        listcr.Start()
-        Dim writers As String = listcr.StandardOutput.ReadToEnd()
-        listcr.WaitForExit()
+        vssadmin.StartInfo = start
+        vssadmin.Start()
+        Dim writers As String = vssadmin.StandardOutput.ReadToEnd()
+        vssadmin.WaitForExit()
         MsgBox(writers, MsgBoxStyle.Information)
     End Sub
 

@@ -29,7 +29,7 @@ Partial Public Class Form1
 
     Private Sub InternetPage_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles InternetPage.Enter
 
-        Dim adapter As String, network_interface As NetworkInterface
+        Dim dns_addresses As String, network_interface As NetworkInterface
 
         Me.Cursor = Windows.Forms.Cursors.WaitCursor
 
@@ -47,18 +47,18 @@ Partial Public Class Form1
 
                 Dim selected As NetworkInterface = Array.Find(adapters, Function(n) n.Description = CStr(AdapterComboBox.SelectedItem))
                 Me.DNSTextBox.Text = "Description: " & selected.Description & vbCrLf & "Type: " & selected.NetworkInterfaceType.ToString & vbCrLf & "Status: " & selected.OperationalStatus.ToString & vbCrLf & "ID: " & selected.Id
-                adapter = ""
-                Me.DisplayDnsAddresses(adapter)
-                Me.DNSTextBox.Text = "DNS Addresses: " & adapter & vbCrLf & DNSTextBox.Text
-                Me.Select_DNS_From_List(adapter)
+                dns_addresses = ""
+                Me.DisplayDnsAddresses(dns_addresses)
+                Me.DNSTextBox.Text = "DNS Addresses: " & dns_addresses & vbCrLf & DNSTextBox.Text
+                Me.Select_DNS_From_List(dns_addresses)
 
                 Dim regKey As Microsoft.Win32.RegistryKey
-                Dim hosts, hfilename As String
+                Dim hosts, hosts_folder As String
 
                 regKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\services\Tcpip\Parameters", True)
-                hfilename = regKey.GetValue("DataBasePath")
+                hosts_folder = regKey.GetValue("DataBasePath")
                 regKey.Close()
-                hosts = My.Computer.FileSystem.ReadAllText(hfilename & "\HOSTS")
+                hosts = My.Computer.FileSystem.ReadAllText(hosts_folder & "\HOSTS")
 
                 If hosts.Contains("hpHosts") Then
                     HostsComboBox.SelectedIndex = HostsComboBox.Items.IndexOf("hpHosts")
@@ -67,7 +67,7 @@ Partial Public Class Form1
                 ElseIf hosts.Contains("http://pgl.yoyo.org/") Then
                     HostsComboBox.SelectedIndex = HostsComboBox.Items.IndexOf("PGL")
                 ElseIf hosts.Contains("Microsoft Corp.") Then
-                    Dim hostsfi As New System.IO.FileInfo(hfilename & "\HOSTS")
+                    Dim hostsfi As New System.IO.FileInfo(hosts_folder & "\HOSTS")
                     If (hostsfi.Length) / 1024 <= 2 Then
                         HostsComboBox.SelectedIndex = HostsComboBox.Items.IndexOf("None")
                     End If
@@ -102,7 +102,7 @@ Partial Public Class Form1
     Private Sub applyhostsfile(ByVal download_address As String, ByVal host_filename As String, ByVal download As Boolean)
         Me.Cursor = Windows.Forms.Cursors.WaitCursor
         Dim finaladdress As String = My.Application.Info.DirectoryPath & "\" & host_filename & "_fresh.txt"
-        Dim hfilename As String
+        Dim hosts_folder As String
         Try
             Dim myproc As New Process()
             Dim ProcessInfo As New ProcessStartInfo("cmd", "/c net stop dnscache & net stop CryptSvc")
@@ -111,7 +111,7 @@ Partial Public Class Form1
             ProcessInfo.UseShellExecute = False
             ProcessInfo.CreateNoWindow = True
             myproc.StartInfo = ProcessInfo
-            hfilename = regKey.GetValue("DataBasePath")
+            hosts_folder = regKey.GetValue("DataBasePath")
             regKey.Close()
             If download Then
                 My.Computer.Network.DownloadFile(download_address, finaladdress, "anonymous", "user@mail.example", True, 10000, True, FileIO.UICancelOption.ThrowException)
@@ -138,8 +138,8 @@ Partial Public Class Form1
             myproc.WaitForExit()
 
             Try
-                FileIO.FileSystem.CopyFile(hfilename & "\HOSTS", hfilename & "\HOSTS_" & DateTime.Now.ToShortDateString.Replace("/", ".") & "-" & DateTime.Now.ToShortTimeString.Replace(":", "."), True)
-                FileIO.FileSystem.CopyFile(finaladdress, hfilename & "\HOSTS", True)
+                FileIO.FileSystem.CopyFile(hosts_folder & "\HOSTS", hosts_folder & "\HOSTS_" & DateTime.Now.ToShortDateString.Replace("/", ".") & "-" & DateTime.Now.ToShortTimeString.Replace(":", "."), True)
+                FileIO.FileSystem.CopyFile(finaladdress, hosts_folder & "\HOSTS", True)
                 MsgBox(host_filename & " hosts filter applied successfully!", MsgBoxStyle.Information)
             Catch ex As Exception
                 MsgBox("An error occured while changing the hosts file: " & vbCrLf & ex.Message & vbCrLf & "Make sure the program has rights to overwrite the hosts file. (e.g. disable antivirus solutions)", MsgBoxStyle.Exclamation, My.Application.Info.Title)
@@ -174,7 +174,7 @@ Partial Public Class Form1
 
     Private Sub HostUpdButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles HostUpdButton.Click
         Me.Cursor = Windows.Forms.Cursors.WaitCursor
-        Dim updates_for, str As String
+        Dim updates_for, pgl_text As String
         updates_for = ""
 
         Dim hphosts_upd, mvps_upd, pgl_upd As Boolean
@@ -202,10 +202,10 @@ Partial Public Class Form1
             My.Computer.Network.DownloadFile("http://pgl.yoyo.org/as/serverlist.php?hostformat=hosts&showintro=0&startdate[day]=&startdate[month]=&startdate[year]=&mimetype=plaintext", finaladdress, "anonymous", "user@mail.example", False, 10000, True)
             Dim pgl_fresh As New System.IO.FileInfo(finaladdress)
             Dim pgl_curr As New System.IO.FileInfo(fileaddress_current)
-            str = My.Computer.FileSystem.ReadAllText(finaladdress)
-            str = str.Replace("127.0.0.1", vbCrLf & "127.0.0.1")
-            str = str.Replace("#", vbCrLf & "#")
-            My.Computer.FileSystem.WriteAllText(finaladdress, str, False)
+            pgl_text = My.Computer.FileSystem.ReadAllText(finaladdress)
+            pgl_text = pgl_text.Replace("127.0.0.1", vbCrLf & "127.0.0.1")
+            pgl_text = pgl_text.Replace("#", vbCrLf & "#")
+            My.Computer.FileSystem.WriteAllText(finaladdress, pgl_text, False)
 
             'existing hphosts update check:
             If Not System.IO.File.Exists(hphosts_curr.FullName) Then
@@ -316,10 +316,10 @@ Partial Public Class Form1
                 If network_interface.Description = AdapterComboBox.SelectedItem Then
 
                     Me.DNSTextBox.Text = "Description: " & network_interface.Description & vbCrLf & "Type: " & network_interface.NetworkInterfaceType.ToString & vbCrLf & "Status: " & network_interface.OperationalStatus.ToString & vbCrLf & "ID: " & network_interface.Id
-                    Dim adapter As String = ""
-                    Me.DisplayDnsAddresses(adapter)
-                    Me.DNSTextBox.Text = "DNS Addresses: " & adapter & vbCrLf & DNSTextBox.Text
-                    Me.Select_DNS_From_List(adapter)
+                    Dim dns_addresses As String = ""
+                    Me.DisplayDnsAddresses(dns_addresses)
+                    Me.DNSTextBox.Text = "DNS Addresses: " & dns_addresses & vbCrLf & DNSTextBox.Text
+                    Me.Select_DNS_From_List(dns_addresses)
 
                 End If
             Next
@@ -404,7 +404,7 @@ Partial Public Class Form1
                     Dim pri As String() = DNS.Split(",")
 
                     Dim ntcmd As New Process
-                    Dim stout As String
+                    Dim stdout As String
                     ntcmd.StartInfo.CreateNoWindow = True
                     ntcmd.StartInfo.UseShellExecute = False
                     ntcmd.StartInfo.RedirectStandardOutput = True
@@ -412,19 +412,19 @@ Partial Public Class Form1
                     ntcmd.StartInfo.Arguments = "interface ip delete dns name=""" + InterfaceDNS.Name + """ all"
                     ntcmd.Start()
                     ntcmd.WaitForExit()
-                    stout += ntcmd.StandardOutput.ReadToEnd()
+                    stdout += ntcmd.StandardOutput.ReadToEnd()
                     ntcmd.StartInfo.Arguments = "interface ip add dns name=""" + InterfaceDNS.Name + """ addr=" + pri(0) + " index=1"
                     ntcmd.Start()
                     ntcmd.WaitForExit()
-                    stout += ntcmd.StandardOutput.ReadToEnd()
+                    stdout += ntcmd.StandardOutput.ReadToEnd()
                     ntcmd.StartInfo.Arguments = "interface ip add dns name=""" + InterfaceDNS.Name + """ addr=" + pri(1) + " index=2"
                     ntcmd.Start()
                     ntcmd.WaitForExit()
-                    stout += ntcmd.StandardOutput.ReadToEnd()
+                    stdout += ntcmd.StandardOutput.ReadToEnd()
 
                     Me.Cursor = Windows.Forms.Cursors.Arrow
 
-                    If stout = "Ok." & vbCrLf & vbCrLf & "Ok." & vbCrLf & vbCrLf & "Ok." & vbCrLf & vbCrLf Then
+                    If stdout = "Ok." & vbCrLf & vbCrLf & "Ok." & vbCrLf & vbCrLf & "Ok." & vbCrLf & vbCrLf Then
                         MsgBox("DNS Change successfull.", MsgBoxStyle.Information, My.Application.Info.Title)
                     End If
 

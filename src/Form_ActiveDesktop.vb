@@ -80,13 +80,13 @@ Public Class Form_ActiveDesktop
     End Sub
 
     Private Sub GroupButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupButton.Click
-        Dim listViewGroup1 As New ListViewGroup
-        Dim Temp As String = InputBox("Please enter the name for the New Group:", "")
-        listViewGroup1.Header = Temp
-        listViewGroup1.Name = Temp
-        Me.MainListView.Groups.Add(listViewGroup1)
+        Dim new_group As New ListViewGroup
+        Dim group_name As String = InputBox("Please enter the name for the New Group:", "")
+        new_group.Header = group_name
+        new_group.Name = group_name
+        Me.MainListView.Groups.Add(new_group)
         Dim List_View_Item As New ListViewItem
-        List_View_Item.Group = listViewGroup1
+        List_View_Item.Group = new_group
         ' AddButton looks for the key "Click" to remove this placeholder once a real entry is
         ' added. A group holding only the placeholder is never queued for saving.
         List_View_Item.Name = "Click"
