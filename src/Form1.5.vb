@@ -226,7 +226,6 @@ Partial Public Class Form1
     End Sub
 
     Private Sub WinSXSButton_Click(sender As System.Object, e As System.EventArgs) Handles WinSXSButton.Click
-        Dim v1 As Version = System.Environment.OSVersion.Version
         Dim os_version As New Version(Environment.OSVersion.Version.Major, Environment.OSVersion.Version.Minor, Environment.OSVersion.Version.Build)
         Dim cleaner As New System.Diagnostics.Process
         Dim start As New System.Diagnostics.ProcessStartInfo
@@ -304,7 +303,7 @@ Partial Public Class Form1
         power.StartInfo = start
         power.Start()
         power.WaitForExit()
-        MsgBox("Operation complete." & vbNewLine & vbNewLine & power.StandardOutput.ReadToEnd().ToString, MsgBoxStyle.Information, My.Application.Info.Title)
+        MsgBox("Operation complete." & vbNewLine & vbNewLine & power.StandardOutput.ReadToEnd(), MsgBoxStyle.Information, My.Application.Info.Title)
         ' Only the disable path records freed space. The enable handler does not call
         ' space_has_been_freed.
         space_has_been_freed()
@@ -319,7 +318,7 @@ Partial Public Class Form1
         power.StartInfo = start
         power.Start()
         power.WaitForExit()
-        MsgBox("Operation complete." & vbNewLine & vbNewLine & power.StandardOutput.ReadToEnd().ToString, MsgBoxStyle.Information)
+        MsgBox("Operation complete." & vbNewLine & vbNewLine & power.StandardOutput.ReadToEnd(), MsgBoxStyle.Information)
     End Sub
 
     Private Sub NTUninstallButton_Click(sender As System.Object, e As System.EventArgs) Handles NTUninstallButton.Click
@@ -380,7 +379,7 @@ Partial Public Class Form1
             Next
             ' The reported gain is the size summed before deletion, not a change in drive free
             ' space.
-            size_freed = Convert.ToSingle(Math.Round(backups_size, 0))
+            size_freed = backups_size
             MsgBox("Results:" & vbNewLine & vbNewLine & "Backups deleted: " & backups_removed.ToString & " Backups open: " & dirs_open.ToString & vbNewLine & "Disk space gained by deletion: ~" & (size_freed / 1024 / 1024).ToString & "MB", MsgBoxStyle.Information)
             NTUninstallButton.Enabled = True
             NTUninstallButton.Text = "Remove Update Backups"
@@ -464,7 +463,6 @@ Partial Public Class Form1
             SrList.Add(objInstance.sequencenumber)
         Next
         SrList.Sort()
-        Dim done_message As String = "Operation complete."
         Dim counter As Integer = 0
         Dim sequence As Integer
         ' SrList is sorted ascending by sequence number, so this removes the lowest numbers and
@@ -475,7 +473,7 @@ Partial Public Class Form1
             Dim result As Integer = SRRemoveRestorePoint(sequence)
             If result = 0 Then counter += 1
         Next
-        MsgBox(done_message, MsgBoxStyle.Information, My.Application.Info.Title)
+        MsgBox("Operation complete.", MsgBoxStyle.Information, My.Application.Info.Title)
         space_has_been_freed()
     End Sub
 
@@ -488,7 +486,7 @@ Partial Public Class Form1
         ' space_free_now was last set. From 10,000,000,000 to 10,500,000,000 gives 500,000,000
         ' bytes, shown as 476.84MB and 0.47GB. A zero or negative change leaves every total
         ' untouched.
-        Dim size_freed As Long = -space_free_now + Math.Round(My.Computer.FileSystem.GetDriveInfo(System.Environment.SystemDirectory.Substring(0, 3)).TotalFreeSpace)
+        Dim size_freed As Long = My.Computer.FileSystem.GetDriveInfo(System.Environment.SystemDirectory.Substring(0, 3)).TotalFreeSpace - space_free_now
         If size_freed > 0 Then
             If FreeSpaceLabel.Text.Contains("(Start an action to free up space)") Then
                 FreeSpaceLabel.Text = FreeSpaceLabel.Text.Replace("last action: (Start an action to free up space)", "last action: " & Math.Round(size_freed / 1024 / 1024, 2).ToString & "MB")

@@ -254,7 +254,6 @@ Partial Public Class Form1
     Private Sub DNSButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DNSButton.Click
         Dim dns_servers As String() = {Nothing, Nothing}
         Dim dns_addr As String(,) = Nothing
-        Dim us_id, us_count As Double
 
         Select Case DNSComboBox.SelectedItem
             Case "Original / Custom"
@@ -262,12 +261,10 @@ Partial Public Class Form1
                 deserialize(dns_obj, My.Application.Info.DirectoryPath & "\dnslist.txt")
                 dns_addr = dns_obj
 
-                us_count = 0
-
-                For us_id = us_count To (dns_addr.Length / 3) - 1
-                    If dns_addr(us_id, 2) = AdapterComboBox.SelectedItem Then
-                        dns_servers(0) = dns_addr(us_id, 0)
-                        dns_servers(1) = dns_addr(us_id, 1)
+                For row As Integer = 0 To (dns_addr.Length / 3) - 1
+                    If dns_addr(row, 2) = AdapterComboBox.SelectedItem Then
+                        dns_servers(0) = dns_addr(row, 0)
+                        dns_servers(1) = dns_addr(row, 1)
                     End If
                 Next
                 If dns_servers(0) = Nothing Then

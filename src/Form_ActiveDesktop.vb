@@ -62,8 +62,8 @@ Public Class Form_ActiveDesktop
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         If Me.MainListView.SelectedItems.Count = 0 Then Exit Sub
         ' The group is recorded so that Apply rewrites its whole value from the list.
-        If (vbCrLf & to_be_changed).Contains(vbCrLf & Me.MainListView.SelectedItems(0).Group.Name.ToString & vbCrLf) = False Then
-            to_be_changed &= Me.MainListView.SelectedItems(0).Group.Name.ToString & vbCrLf
+        If (vbCrLf & to_be_changed).Contains(vbCrLf & Me.MainListView.SelectedItems(0).Group.Name & vbCrLf) = False Then
+            to_be_changed &= Me.MainListView.SelectedItems(0).Group.Name & vbCrLf
         End If
         Dim List_View_Item As New ListViewItem
         List_View_Item.Name = InputBox("Please enter the exclusion file. The item will be assigned to the Group currently selected in the list.  Read the instructions above the list for instructions.", "Add New Exclusion")
