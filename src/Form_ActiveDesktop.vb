@@ -46,7 +46,7 @@ Public Class Form_ActiveDesktop
             ' The group's Name is used later as the registry value name.
             Me.MainListView.Groups.Add(value, value)
             Dim values As Array = Nothing
-            Form1.read_multi_sz(values, &H80000002, "System\CurrentControlSet\Control\BackupRestore\FilesNotToSnapshot", value)
+            Form1.read_multi_sz(values, RegistryHive.LocalMachine, "System\CurrentControlSet\Control\BackupRestore\FilesNotToSnapshot", value)
             For Each item As Object In values
                 Dim List_View_Item As New ListViewItem
                 List_View_Item.Text = item
