@@ -301,7 +301,7 @@ Partial Public Class Form1
         AboutBox.ShowDialog()
     End Sub
 
-    Private Sub CreateARestorePointToolStripMenuItem_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateARestorePointToolStripMenuItem.Click
+    Private Sub CreateARestorePointToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateARestorePointToolStripMenuItem.Click
         Dim newwindowsthread As New Threading.Thread(AddressOf CreateRestorePoint)
         newwindowsthread.Start()
     End Sub

@@ -48,7 +48,7 @@ Partial Public Class Form1
                 Dim selected As NetworkInterface = Array.Find(adapters, Function(n) n.Description = CStr(AdapterComboBox.SelectedItem))
                 Me.DNSTextBox.Text = "Description: " & selected.Description & vbCrLf & "Type: " & selected.NetworkInterfaceType.ToString & vbCrLf & "Status: " & selected.OperationalStatus.ToString & vbCrLf & "ID: " & selected.Id
                 dns_addresses = ""
-                Me.DisplayDnsAddresses(dns_addresses)
+                Me.GetDnsAddresses(dns_addresses)
                 Me.DNSTextBox.Text = "DNS Addresses: " & dns_addresses & vbCrLf & DNSTextBox.Text
                 Me.Select_DNS_From_List(dns_addresses)
 
@@ -314,7 +314,7 @@ Partial Public Class Form1
 
                     Me.DNSTextBox.Text = "Description: " & network_interface.Description & vbCrLf & "Type: " & network_interface.NetworkInterfaceType.ToString & vbCrLf & "Status: " & network_interface.OperationalStatus.ToString & vbCrLf & "ID: " & network_interface.Id
                     Dim dns_addresses As String = ""
-                    Me.DisplayDnsAddresses(dns_addresses)
+                    Me.GetDnsAddresses(dns_addresses)
                     Me.DNSTextBox.Text = "DNS Addresses: " & dns_addresses & vbCrLf & DNSTextBox.Text
                     Me.Select_DNS_From_List(dns_addresses)
 
@@ -323,7 +323,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Public Sub DisplayDnsAddresses(ByRef dns_address As String)
+    Public Sub GetDnsAddresses(ByRef dns_address As String)
         dns_address = Nothing
         Dim adapters() As NetworkInterface = NetworkInterface.GetAllNetworkInterfaces
         For Each netadapter In adapters

@@ -63,7 +63,7 @@ Partial Class Form1
                     "ID: " & adapter.Id
 
                 Dim ddns As String = ""
-                DisplayDnsAddresses(ddns)
+                GetDnsAddresses(ddns)
                 Me.DNSTextBox.Text = "DNS Addresses: " & ddns & vbCrLf & Me.DNSTextBox.Text
                 Select_DNS_From_List(ddns)
 
@@ -107,7 +107,7 @@ Partial Class Form1
 
     End Sub
 
-    Private Sub CleanupButton_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CleanupButton.Click
+    Private Sub CleanupButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CleanupButton.Click
         Dim settings As Process = Process.Start("Cleanmgr", "/sageset:65535")
         If settings IsNot Nothing Then settings.WaitForExit()
         Process.Start("Cleanmgr", "/sagerun:65535")
