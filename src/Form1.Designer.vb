@@ -1,6 +1,8 @@
 Partial Class Form1
     Inherits System.Windows.Forms.Form
 
+#Region " Windows Form Designer generated code "
+
     'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
     'Può essere modificata usando Progettazione Windows Form.  
     'Non modificarla nell'editor del codice.
@@ -1620,4 +1622,6 @@ Partial Class Form1
         Me.PerformLayout()
 
     End Sub
+
+#End Region
 End Class
