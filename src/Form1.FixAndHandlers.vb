@@ -42,8 +42,8 @@ Partial Class Form1
             If CBool(mo("IPEnabled")) AndAlso mo("Caption").Equals(nicName) Then
                 Dim newDNS = mo.GetMethodParameters("SetDNSServerSearchOrder")
                 newDNS("DNSServerSearchOrder") = Nothing
-                Dim enableDHCP = mo.InvokeMethod("EnableDHCP", Nothing, Nothing)
-                Dim setDNS = mo.InvokeMethod("SetDNSServerSearchOrder", newDNS, Nothing)
+                mo.InvokeMethod("EnableDHCP", Nothing, Nothing)
+                mo.InvokeMethod("SetDNSServerSearchOrder", newDNS, Nothing)
             End If
         Next
     End Sub

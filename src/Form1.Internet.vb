@@ -379,11 +379,10 @@ Partial Public Class Form1
                 If CBool(MO.Item("IPEnabled")) = True Then
                     If MO.Item("Caption").ToString.Contains(NIC) = True Then
                         Dim NewDNS As ManagementBaseObject
-                        Dim dns_result As ManagementBaseObject
                         Try
                             NewDNS = MO.GetMethodParameters("SetDNSServerSearchOrder")
                             NewDNS("DNSServerSearchOrder") = DNS.Split(",")
-                            dns_result = MO.InvokeMethod("SetDNSServerSearchOrder", NewDNS, Nothing)
+                            MO.InvokeMethod("SetDNSServerSearchOrder", NewDNS, Nothing)
                         Catch ex As Exception
                             MsgBox(ex.Message)
                         End Try
