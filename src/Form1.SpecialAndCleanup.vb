@@ -179,8 +179,8 @@ Partial Public Class Form1
             CleanProgressBar.Value = 0
             CleanProgressBar.Maximum = files_no
             Dim files_removed As Integer = 0
-            Dim files As String() = Directory.GetFiles(Path.GetTempPath(), "*.*", SearchOption.AllDirectories)
-            For Each temp_file As String In files
+            Dim user_temp_files As String() = Directory.GetFiles(Path.GetTempPath(), "*.*", SearchOption.AllDirectories)
+            For Each temp_file As String In user_temp_files
                 Try
                     File.Delete(temp_file)
                     files_removed += 1
@@ -192,8 +192,8 @@ Partial Public Class Form1
                     CleanLabel.Text = "Deleted: " & files_removed & "/" & files_no.ToString & ", Open: " & open
                 End Try
             Next
-            Dim files1 As String() = Directory.GetFiles(Environment.GetEnvironmentVariable("windir") & "\Temp", "*.*", SearchOption.AllDirectories)
-            For Each temp_file As String In files1
+            Dim windir_temp_files As String() = Directory.GetFiles(Environment.GetEnvironmentVariable("windir") & "\Temp", "*.*", SearchOption.AllDirectories)
+            For Each temp_file As String In windir_temp_files
                 Try
                     File.Delete(temp_file)
                     files_removed += 1
