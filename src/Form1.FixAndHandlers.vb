@@ -62,10 +62,10 @@ Partial Class Form1
                     "Status: " & adapter.OperationalStatus.ToString & vbCrLf & _
                     "ID: " & adapter.Id
 
-                Dim ddns As String = ""
-                GetDnsAddresses(ddns)
-                Me.DNSTextBox.Text = "DNS Addresses: " & ddns & vbCrLf & Me.DNSTextBox.Text
-                Select_DNS_From_List(ddns)
+                Dim dns_addresses As String = ""
+                GetDnsAddresses(dns_addresses)
+                Me.DNSTextBox.Text = "DNS Addresses: " & dns_addresses & vbCrLf & Me.DNSTextBox.Text
+                Select_DNS_From_List(dns_addresses)
 
             End If
 
